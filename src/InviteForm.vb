@@ -1,0 +1,20 @@
+Public Class InviteForm
+    Private Sub SendInviteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendInviteButton.Click
+        ' Copied to AppState before Close so the values outlive this dialog.
+        AppState.iw = True
+        AppState.ix = Me.ChatRoomNameBox.Text
+        AppState.iy = Me.InviteMessageBox.Text
+        AppState.iz = Me.SnListBox.Text
+        AppState.ig.gq.jy(Me.ChatRoomNameBox.Text, ResourceStrings.zo(-1846906975))
+        Me.Close()
+    End Sub
+
+    Private Sub InviteForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Default room name is a fixed prefix plus AppState.jb(10, 100000), editable by the user.
+        Me.ChatRoomNameBox.Text = ResourceStrings.zo(-1846908603) & CStr(AppState.jb(10, 100000))
+    End Sub
+
+    Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,118 @@
+Public NotInheritable Class LoginForm
+
+    Private READ_XML As Bootstrapper
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub c_signon_Click(ByVal sender As Object, ByVal e As EventArgs) Handles c_signon.Click
+        loginevent()
+
+    End Sub
+
+    'Loginevent işlemlerini başlatır
+    Private Sub loginevent()
+        AppState.ij.nm.Text = b_screennames.Text
+        AppState.ij.Left = Left
+        AppState.ij.Top = Top
+
+        AppState.ij.Show()
+        AppState.im.Text = (b_screennames.Text + " durumunu seçin")
+        AppState.it = b_screennames.Text
+        AppState.ir.fj()
+        ' Hidden, not closed: disposing this form ends the whole process.
+        Me.Visible = False
+        Dim hp As String
+        ' When the box still holds this resource string, the saved value hl is reused; any other
+        ' text is encoded with cy and replaces hl.
+        If t_passw.Text = ResourceStrings.zo(-1846911310) Then
+            hp = AppState.UserPreferences.hl
+        Else
+            hp = PasswordEncoder.cy(t_passw.Text)
+            AppState.UserPreferences.hl = hp
+        End If
+        If AppState.UserPreferences.hk <> b_screennames.Text Then
+            AppState.UserPreferences.hk = b_screennames.Text
+        End If
+
+        ' Runs after hl and hk are updated, so it sees both new values.
+        AppState.UserPreferences.ace()
+
+        ' em always receives the encoded value hp, never the typed text.
+        AppState.ih.em(b_screennames.Text, hp)
+    End Sub
+    Private Sub t_passw_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles t_passw.KeyUp
+        If t_passw.Text.Length > 0 Then
+            t_passw.PasswordChar = "*"c
+
+
+            Return
+        End If
+
+        t_passw.PasswordChar = ControlChars.NullChar
+    End Sub
+    Private Sub t_passw_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles t_passw.MouseClick
+        t_passw.Text = [String].Empty
+    End Sub
+    Private Sub c_setup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles c_setup.Click
+        ' A closed form is disposed and cannot be shown again, so a new one is made.
+        If Not AppState.io.IsDisposed Then
+            AppState.io.Show()
+            Return
+
+        End If
+
+        AppState.io = New SettingsForm()
+        AppState.io.Show()
+    End Sub
+    Private Sub t_passw_Click(ByVal sender As Object, ByVal e As EventArgs) Handles t_passw.Click
+        t_passw.Clear()
+    End Sub
+    Private Sub LoginForm_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+        ' Activated fires on every activation, so with hn set, sign-in starts without a click.
+        If AppState.UserPreferences.hn Then
+            loginevent()
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' End stops the whole application, so this form must live as long as the program.
+    ''' </summary>
+    Private Sub LoginForm_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        End
+
+
+    End Sub
+    Private Sub LoginForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        Text = AppState.iv.gy(0)
+        l_screenurl.Text = AppState.iv.gy(1)
+        label1.Text = AppState.iv.gy(2)
+        l_forgotpwurl.Text = AppState.iv.gy(3)
+        SavePasswordCheck.Text = AppState.iv.gy(4)
+        AutoLoginCheck.Text = AppState.iv.gy(5)
+        If AppState.UserPreferences.hl <> [String].Empty Then
+            t_passw.Text = AppState.iv.gy(6)
+        End If
+        If AppState.UserPreferences.hk <> [String].Empty Then
+            b_screennames.Text = AppState.UserPreferences.hk
+        End If
+        l_verx.Text = "Model Versiyon: " + Application.ProductVersion
+
+        READ_XML = New Bootstrapper()
+        READ_XML.jg()
+
+    End Sub
+    Private Sub l_screenurl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles l_screenurl.Click
+        Process.Start(ResourceStrings.zo(-1846911233), CStr(1))
+    End Sub
+    Private Sub AutoLoginCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoLoginCheck.Click
+        AppState.UserPreferences.ht(AutoLoginCheck.Checked)
+
+
+    End Sub
+    Private Sub SavePasswordCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SavePasswordCheck.Click
+        AppState.UserPreferences.hr(SavePasswordCheck.Checked)
+
+    End Sub
+End Class
