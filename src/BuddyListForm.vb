@@ -255,4 +255,40 @@ Public NotInheritable Class BuddyListForm
         _chatForm.SetDesktopLocation(Location.X, Location.Y)
     End Sub
 
+    ''' <summary>
+    ''' Fills the tree from ContactData: each group with its online buddies, and the buddies who
+    ''' are not online in one more group, collapsed or expanded as last saved.
+    ''' </summary>
+    Public Sub RefreshContacts()
+        Dim collapsed As Boolean = AppState.UserPreferences.GroupCollapsed
+        Dim offline As New TreeNode(ResourceStrings.GetString(-1846902814))
+        ContactsTree.BeginUpdate()
+        ContactsTree.Nodes.Clear()
+        For Each g As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Group)
+            Dim group As TreeNode = ContactsTree.Nodes.Add(g.Address)
+            For Each b As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Buddy AndAlso e.Sequence = g.Sequence)
+                Dim buddy As New TreeNode(b.Address, 1, 1)
+                If AppState.Connection.Online.Contains(b.Address) Then group.Nodes.Add(buddy) Else offline.Nodes.Add(buddy)
+            Next
+        Next
+        ContactsTree.Nodes.Add(offline)
+        ContactsTree.ExpandAll()
+        If collapsed Then offline.Collapse()
+        ContactsTree.EndUpdate()
+    End Sub
+
+    ''' <summary>Makes the away menu hold one item per stored away message.</summary>
+    Public Sub FillAwayMenu()
+        While AwayContextMenu.Items.Count > 2
+            AwayContextMenu.Items.RemoveAt(2)
+        End While
+        For Each name As String In AppState.AwayMessages.Names
+            AddAwayItem(name)
+        Next
+    End Sub
+
+    Public Sub AddAwayItem(ByVal name As String)
+        AwayContextMenu.Items.Add(name, Nothing, AddressOf OpenMenuItemWindow)
+    End Sub
+
 End Class

@@ -64,10 +64,10 @@ Public Class ChatForm2
         If (Not ParticipantList.SelectedIndex = -1) Then
             Dim ct As String = ParticipantList.SelectedItem.ToString
 
-            ' A chat is started only for names not already in NameNParams, so selecting the same
+            ' A chat is started only for names not already in _openChats, so selecting the same
             ' person twice does not open a second chat.
-            If (Not AppState.ChatManager.NameNParams.Contains(ct)) Then
-                AppState.ChatManager.StartChat(ct)
+            If (Not AppState.MessagingWindow._openChats.Contains(ct)) Then
+                AppState.MessagingWindow.OpenConversation(ct)
             End If
         End If
     End Sub

@@ -58,12 +58,12 @@ Public Class ContactsForm
             ' A node with no Tag splits to a single empty field and is ignored.
             If mS.Length > 1 Then
                 If mS(0) = "Buddy" Then
-                    AppState.Client.ContactGroups.SendContactChange(mS(2), CInt(mS(1)), 0, 1)
+                    AppState.Connection.ContactGroups.SendContactChange(mS(2), CInt(mS(1)), 0, 1)
                     T_ContactsList.SelectedNode.Remove()
                 End If
 
                 If mS(0) = "Group" Then
-                    AppState.Client.ContactGroups.SendContactChange(mS(3), CInt(mS(2)), CInt(mS(1)), 0)
+                    AppState.Connection.ContactGroups.SendContactChange(mS(3), CInt(mS(2)), CInt(mS(1)), 0)
                     T_ContactsList.SelectedNode.Remove()
                 End If
             End If
@@ -94,7 +94,7 @@ Public Class ContactsForm
             End If
         Next
 
-        AppState.Client.ContactGroups.SendContactChange(mS)
+        AppState.Connection.ContactGroups.SendContactChange(mS)
         LoadContacts()
     End Sub
 

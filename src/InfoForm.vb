@@ -8,8 +8,8 @@ Public Class InfoForm
     ''' Hides instead of closing, so this instance can be shown again.
     ''' </summary>
     Private Sub sp_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        AppState.ih.abz()
-        AppState.ii.Visible = True
+        AppState.Connection.Disconnect()
+        AppState.ConnectionWindow.Visible = True
         Me.Visible = False
     End Sub
 End Class

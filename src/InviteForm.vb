@@ -5,16 +5,21 @@ Public Class InviteForm
         AppState.ix = Me.ChatRoomNameBox.Text
         AppState.iy = Me.InviteMessageBox.Text
         AppState.iz = Me.SnListBox.Text
-        AppState.ig.gq.jy(Me.ChatRoomNameBox.Text, ResourceStrings.zo(-1846906975))
+        AppState.Connection.gq.jy(Me.ChatRoomNameBox.Text, ResourceStrings.GetString(-1846906975))
         Me.Close()
     End Sub
 
     Private Sub InviteForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Default room name is a fixed prefix plus AppState.jb(10, 100000), editable by the user.
-        Me.ChatRoomNameBox.Text = ResourceStrings.zo(-1846908603) & CStr(AppState.jb(10, 100000))
+        ' Default room name is a fixed prefix plus AppState._GetRandomIntBetween(10, 100000), editable by the user.
+        Me.ChatRoomNameBox.Text = ResourceStrings.GetString(-1846908603) & CStr(AppState._GetRandomIntBetween(10, 100000))
     End Sub
 
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Me.Close()
     End Sub
+
+    Public Function GetSnListBox() As TextBox
+        Return SnListBox
+    End Function
+
 End Class

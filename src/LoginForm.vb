@@ -18,15 +18,15 @@ Public NotInheritable Class LoginForm
         AppState.ij.Top = Top
 
         AppState.ij.Show()
-        AppState.im.Text = (b_screennames.Text + " durumunu seçin")
+        AppState.MessagingWindow.Text = (b_screennames.Text + " durumunu seçin")
         AppState.it = b_screennames.Text
         AppState.ir.fj()
         ' Hidden, not closed: disposing this form ends the whole process.
         Me.Visible = False
         Dim hp As String
-        ' When the box still holds this resource string, the saved value hl is reused; any other
+        ' When the box still holds the saved-password text GetMessage(6), the saved value hl is reused; any other
         ' text is encoded with cy and replaces hl.
-        If t_passw.Text = ResourceStrings.zo(-1846911310) Then
+        If t_passw.Text = AppState.SystemMessages.GetMessage(6) Then
             hp = AppState.UserPreferences.hl
         Else
             hp = PasswordEncoder.cy(t_passw.Text)
@@ -40,7 +40,7 @@ Public NotInheritable Class LoginForm
         AppState.UserPreferences.ace()
 
         ' em always receives the encoded value hp, never the typed text.
-        AppState.ih.em(b_screennames.Text, hp)
+        AppState.Connection.em(b_screennames.Text, hp)
     End Sub
     Private Sub t_passw_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles t_passw.KeyUp
         If t_passw.Text.Length > 0 Then
@@ -57,14 +57,14 @@ Public NotInheritable Class LoginForm
     End Sub
     Private Sub c_setup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles c_setup.Click
         ' A closed form is disposed and cannot be shown again, so a new one is made.
-        If Not AppState.io.IsDisposed Then
-            AppState.io.Show()
+        If Not AppState.SettingsWindow.IsDisposed Then
+            AppState.SettingsWindow.Show()
             Return
 
         End If
 
-        AppState.io = New SettingsForm()
-        AppState.io.Show()
+        AppState.SettingsWindow = New SettingsForm()
+        AppState.SettingsWindow.Show()
     End Sub
     Private Sub t_passw_Click(ByVal sender As Object, ByVal e As EventArgs) Handles t_passw.Click
         t_passw.Clear()
@@ -85,14 +85,14 @@ Public NotInheritable Class LoginForm
 
     End Sub
     Private Sub LoginForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Text = AppState.iv.gy(0)
-        l_screenurl.Text = AppState.iv.gy(1)
-        label1.Text = AppState.iv.gy(2)
-        l_forgotpwurl.Text = AppState.iv.gy(3)
-        SavePasswordCheck.Text = AppState.iv.gy(4)
-        AutoLoginCheck.Text = AppState.iv.gy(5)
+        Text = AppState.SystemMessages.GetMessage(0)
+        l_screenurl.Text = AppState.SystemMessages.GetMessage(1)
+        label1.Text = AppState.SystemMessages.GetMessage(2)
+        l_forgotpwurl.Text = AppState.SystemMessages.GetMessage(3)
+        SavePasswordCheck.Text = AppState.SystemMessages.GetMessage(4)
+        AutoLoginCheck.Text = AppState.SystemMessages.GetMessage(5)
         If AppState.UserPreferences.hl <> [String].Empty Then
-            t_passw.Text = AppState.iv.gy(6)
+            t_passw.Text = AppState.SystemMessages.GetMessage(6)
         End If
         If AppState.UserPreferences.hk <> [String].Empty Then
             b_screennames.Text = AppState.UserPreferences.hk
@@ -104,7 +104,7 @@ Public NotInheritable Class LoginForm
 
     End Sub
     Private Sub l_screenurl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles l_screenurl.Click
-        Process.Start(ResourceStrings.zo(-1846911233), CStr(1))
+        Process.Start(ResourceStrings.GetString(-1846911233), CStr(1))
     End Sub
     Private Sub AutoLoginCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoLoginCheck.Click
         AppState.UserPreferences.ht(AutoLoginCheck.Checked)

@@ -9,7 +9,7 @@ Public NotInheritable Class PacketHandler
                 Dim sx As Integer = CInt(fwl.abr(False))
                 Dim uy As Integer = fwl.abq(False)
                 Dim userName As String = fwl.dh(fwl.dh(False), False)
-                AppState.im.px(sx)
+                AppState.MessagingWindow.CloseConversation(sx)
             Case AppState.PacketType.InstantMessage
                 fwl.dj(data)
                 fwl.abr(False)
@@ -17,7 +17,7 @@ Public NotInheritable Class PacketHandler
                 Dim sx As Integer = fwl.abq(False)
                 Dim userName As String = fwl.dh(fwl.dh(False), False)
                 Dim uy As Integer = fwl.abq(False)
-                AppState.im.px(userName, uy)
+                AppState.MessagingWindow.UpdateConversationValue(userName, uy)
             Case AppState.PacketType.SuggestClip
                 fwl.dj(data)
                 fwl.abr(False)
@@ -51,17 +51,17 @@ Public NotInheritable Class PacketHandler
                                 fwl.dh(False)
                                 length = fwl.abq(False)
                                 ftp1 = Mid(fwl.dh(length, False), 5)
-                                If Not AppState.im.pu.Contains(userName) Then
+                                If Not AppState.MessagingWindow._openChats.Contains(userName) Then
                                     If AppState.ContactData.dp(userName) Then
-                                        AppState.im.px(userName)
-                                        AppState.im.px(userName, ftp1)
+                                        AppState.MessagingWindow.OpenConversation(userName)
+                                        AppState.MessagingWindow.UpdateConversationText(userName, ftp1)
                                     Else
                                         Dim f As New ChatWindow(userName, ftp1)
                                         f.Show()
                                     End If
-                                    My.Computer.Audio.Play(System.Windows.Forms.Application.StartupPath & ResourceStrings.zo(-1846904320))
+                                    My.Computer.Audio.Play(System.Windows.Forms.Application.StartupPath & ResourceStrings.GetString(-1846904320))
                                 Else
-                                    AppState.im.px(userName, ftp1)
+                                    AppState.MessagingWindow.UpdateConversationText(userName, ftp1)
                                 End If
                             Else
                                 fwl.dj(size)
@@ -87,7 +87,7 @@ Public NotInheritable Class PacketHandler
                                             ftp5 = fwl.dh(chl3, False)
                                         Case 10001
                                             Select Case chl
-                                                Case PasswordEncoder.dc(ResourceStrings.zo(-1846903961))
+                                                Case PasswordEncoder.dc(ResourceStrings.GetString(-1846903961))
                                                     Dim posi2 As Integer = fwl.abo() + chl3
                                                     Dim chl4 As Integer
                                                     Dim cxt As String
@@ -115,25 +115,25 @@ Public NotInheritable Class PacketHandler
 
     Public Sub SendPacket(ByVal target As String, ByVal msg As String, ByVal id As Integer)
         Dim s2 As String
-        Dim mss As PacketWriter = New PacketWriter(AppState.ap.Message, 6)
-        mss.gj(0.0)
-        mss.gj(CDbl(id))
-        mss.gj(1)
-        mss.gj(CByte(target.Length))
-        mss.gk(target)
-        s2 = mss.gj(2, ResourceStrings.zo(-1846904215))
-        mss.gj(s2, ResourceStrings.zo(-1846904223))
+        Dim mss As PacketWriter = New PacketWriter(AppState.SnacFamily.Message, 6)
+        mss.AddByte(0.0)
+        mss.AddByte(CDbl(id))
+        mss.AddByte(1)
+        mss.AddByte(CByte(target.Length))
+        mss.AddString(target)
+        s2 = mss.gj(2, ResourceStrings.GetString(-1846904215))
+        mss.gj(s2, ResourceStrings.GetString(-1846904223))
         mss.gj(s2, PasswordEncoder.cw(3))
-        mss.gj(s2, ResourceStrings.zo(-1846904223))
-        mss.gj(s2, ResourceStrings.zo(-1846904223))
-        mss.gj(s2, ResourceStrings.zo(-1846904199))
-        mss.gj(s2, ResourceStrings.zo(-1846904223))
-        mss.gj(s2, ResourceStrings.zo(-1846904223))
+        mss.gj(s2, ResourceStrings.GetString(-1846904223))
+        mss.gj(s2, ResourceStrings.GetString(-1846904223))
+        mss.gj(s2, ResourceStrings.GetString(-1846904199))
+        mss.gj(s2, ResourceStrings.GetString(-1846904223))
+        mss.gj(s2, ResourceStrings.GetString(-1846904223))
         mss.gj(s2, PasswordEncoder.cw(msg.Length + 4))
         mss.gj(s2, PasswordEncoder.cw(0.0))
         mss.gj(s2, msg)
         mss.gj(3, String.Empty)
-        AppState.ig.gw(0.0, CByte(2), mss.gj(False))
+        AppState.Connection.SendPacket(0.0, CByte(2), mss.MakeBuffer(False))
     End Sub
 
 End Class

@@ -18,7 +18,7 @@ Partial Public NotInheritable Class SettingsForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim tn3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode(ResourceStrings.zo(-1846911266))
+        Dim tn3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode(ResourceStrings.GetString(-1846911266))
         Me.Label1 = New System.Windows.Forms.Label()
         Me.lb_SettingItems = New System.Windows.Forms.ListBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
@@ -73,17 +73,17 @@ Partial Public NotInheritable Class SettingsForm
         '
         Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(37, 12)
-        Me.Label1.Name = ResourceStrings.zo(-1846911361)
+        Me.Label1.Name = ResourceStrings.GetString(-1846911361)
         Me.Label1.Size = New System.Drawing.Size(49, 13)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = ResourceStrings.zo(-1846912730)
+        Me.Label1.Text = ResourceStrings.GetString(-1846912730)
         '
         'lb_SettingItems
         '
         Me.lb_SettingItems.FormattingEnabled = True
-        Me.lb_SettingItems.Items.AddRange(New Object() {ResourceStrings.zo(-1846912713), ResourceStrings.zo(-1846912762), String.Empty, ResourceStrings.zo(-1846912748), ResourceStrings.zo(-1846912666), String.Empty, ResourceStrings.zo(-1846912645)})
+        Me.lb_SettingItems.Items.AddRange(New Object() {ResourceStrings.GetString(-1846912713), ResourceStrings.GetString(-1846912762), String.Empty, ResourceStrings.GetString(-1846912748), ResourceStrings.GetString(-1846912666), String.Empty, ResourceStrings.GetString(-1846912645)})
         Me.lb_SettingItems.Location = New System.Drawing.Point(12, 28)
-        Me.lb_SettingItems.Name = ResourceStrings.zo(-1846912695)
+        Me.lb_SettingItems.Name = ResourceStrings.GetString(-1846912695)
         Me.lb_SettingItems.Size = New System.Drawing.Size(102, 342)
         Me.lb_SettingItems.TabIndex = 1
         '
@@ -93,30 +93,30 @@ Partial Public NotInheritable Class SettingsForm
         Me.GroupBox1.Controls.Add(Me.AutoSignOnCheckBox)
         Me.GroupBox1.Controls.Add(Me.SavePasswordCheckBox)
         Me.GroupBox1.Location = New System.Drawing.Point(19, 30)
-        Me.GroupBox1.Name = ResourceStrings.zo(-1846908073)
+        Me.GroupBox1.Name = ResourceStrings.GetString(-1846908073)
         Me.GroupBox1.Size = New System.Drawing.Size(398, 99)
         Me.GroupBox1.TabIndex = 2
         Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = ResourceStrings.zo(-1846907942)
+        Me.GroupBox1.Text = ResourceStrings.GetString(-1846907942)
         '
         'CheckBox3
         '
         Me.CheckBox3.AutoSize = True
         Me.CheckBox3.Location = New System.Drawing.Point(17, 67)
-        Me.CheckBox3.Name = ResourceStrings.zo(-1846912685)
+        Me.CheckBox3.Name = ResourceStrings.GetString(-1846912685)
         Me.CheckBox3.Size = New System.Drawing.Size(193, 17)
         Me.CheckBox3.TabIndex = 2
-        Me.CheckBox3.Text = ResourceStrings.zo(-1846912605)
+        Me.CheckBox3.Text = ResourceStrings.GetString(-1846912605)
         Me.CheckBox3.UseVisualStyleBackColor = True
         '
         'AutoSignOnCheckBox
         '
         Me.AutoSignOnCheckBox.AutoSize = True
         Me.AutoSignOnCheckBox.Location = New System.Drawing.Point(17, 44)
-        Me.AutoSignOnCheckBox.Name = ResourceStrings.zo(-1846912613)
+        Me.AutoSignOnCheckBox.Name = ResourceStrings.GetString(-1846912613)
         Me.AutoSignOnCheckBox.Size = New System.Drawing.Size(223, 17)
         Me.AutoSignOnCheckBox.TabIndex = 1
-        Me.AutoSignOnCheckBox.Text = ResourceStrings.zo(-1846912536)
+        Me.AutoSignOnCheckBox.Text = ResourceStrings.GetString(-1846912536)
         Me.AutoSignOnCheckBox.UseVisualStyleBackColor = True
         '
         'SavePasswordCheckBox
@@ -125,21 +125,21 @@ Partial Public NotInheritable Class SettingsForm
         Me.SavePasswordCheckBox.Checked = True
         Me.SavePasswordCheckBox.CheckState = System.Windows.Forms.CheckState.Checked
         Me.SavePasswordCheckBox.Location = New System.Drawing.Point(17, 21)
-        Me.SavePasswordCheckBox.Name = ResourceStrings.zo(-1846911485)
+        Me.SavePasswordCheckBox.Name = ResourceStrings.GetString(-1846911485)
         Me.SavePasswordCheckBox.Size = New System.Drawing.Size(100, 17)
         Me.SavePasswordCheckBox.TabIndex = 0
-        Me.SavePasswordCheckBox.Text = ResourceStrings.zo(-1846911469)
+        Me.SavePasswordCheckBox.Text = ResourceStrings.GetString(-1846911469)
         Me.SavePasswordCheckBox.UseVisualStyleBackColor = True
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Font = New System.Drawing.Font(ResourceStrings.zo(-1846908443), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Font = New System.Drawing.Font(ResourceStrings.GetString(-1846908443), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.Location = New System.Drawing.Point(3, -1)
-        Me.Label2.Name = ResourceStrings.zo(-1846904893)
+        Me.Label2.Name = ResourceStrings.GetString(-1846904893)
         Me.Label2.Size = New System.Drawing.Size(75, 13)
         Me.Label2.TabIndex = 3
-        Me.Label2.Text = ResourceStrings.zo(-1846912762)
+        Me.Label2.Text = ResourceStrings.GetString(-1846912762)
         '
         'GroupBox2
         '
@@ -148,16 +148,16 @@ Partial Public NotInheritable Class SettingsForm
         Me.GroupBox2.Controls.Add(Me.Label3)
         Me.GroupBox2.Controls.Add(Me.t_serverhost)
         Me.GroupBox2.Location = New System.Drawing.Point(19, 135)
-        Me.GroupBox2.Name = ResourceStrings.zo(-1846912552)
+        Me.GroupBox2.Name = ResourceStrings.GetString(-1846912552)
         Me.GroupBox2.Size = New System.Drawing.Size(398, 84)
         Me.GroupBox2.TabIndex = 4
         Me.GroupBox2.TabStop = False
-        Me.GroupBox2.Text = ResourceStrings.zo(-1846912984)
+        Me.GroupBox2.Text = ResourceStrings.GetString(-1846912984)
         '
         't_serverport
         '
         Me.t_serverport.Location = New System.Drawing.Point(210, 30)
-        Me.t_serverport.Name = ResourceStrings.zo(-1846912969)
+        Me.t_serverport.Name = ResourceStrings.GetString(-1846912969)
         Me.t_serverport.Size = New System.Drawing.Size(69, 20)
         Me.t_serverport.TabIndex = 3
         '
@@ -165,24 +165,24 @@ Partial Public NotInheritable Class SettingsForm
         '
         Me.Label4.AutoSize = True
         Me.Label4.Location = New System.Drawing.Point(175, 33)
-        Me.Label4.Name = ResourceStrings.zo(-1846905279)
+        Me.Label4.Name = ResourceStrings.GetString(-1846905279)
         Me.Label4.Size = New System.Drawing.Size(29, 13)
         Me.Label4.TabIndex = 2
-        Me.Label4.Text = ResourceStrings.zo(-1846913020)
+        Me.Label4.Text = ResourceStrings.GetString(-1846913020)
         '
         'Label3
         '
         Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(9, 33)
-        Me.Label3.Name = ResourceStrings.zo(-1846905115)
+        Me.Label3.Name = ResourceStrings.GetString(-1846905115)
         Me.Label3.Size = New System.Drawing.Size(32, 13)
         Me.Label3.TabIndex = 1
-        Me.Label3.Text = ResourceStrings.zo(-1846913000)
+        Me.Label3.Text = ResourceStrings.GetString(-1846913000)
         '
         't_serverhost
         '
         Me.t_serverhost.Location = New System.Drawing.Point(47, 30)
-        Me.t_serverhost.Name = ResourceStrings.zo(-1846912916)
+        Me.t_serverhost.Name = ResourceStrings.GetString(-1846912916)
         Me.t_serverhost.Size = New System.Drawing.Size(122, 20)
         Me.t_serverhost.TabIndex = 0
         '
@@ -190,57 +190,57 @@ Partial Public NotInheritable Class SettingsForm
         '
         Me.checkBox4.AutoSize = True
         Me.checkBox4.Location = New System.Drawing.Point(36, 248)
-        Me.checkBox4.Name = ResourceStrings.zo(-1846912903)
+        Me.checkBox4.Name = ResourceStrings.GetString(-1846912903)
         Me.checkBox4.Size = New System.Drawing.Size(215, 17)
         Me.checkBox4.TabIndex = 3
-        Me.checkBox4.Text = ResourceStrings.zo(-1846912951)
+        Me.checkBox4.Text = ResourceStrings.GetString(-1846912951)
         Me.checkBox4.UseVisualStyleBackColor = True
         '
         'checkBox5
         '
         Me.checkBox5.AutoSize = True
         Me.checkBox5.Location = New System.Drawing.Point(36, 271)
-        Me.checkBox5.Name = ResourceStrings.zo(-1846912834)
+        Me.checkBox5.Name = ResourceStrings.GetString(-1846912834)
         Me.checkBox5.Size = New System.Drawing.Size(143, 17)
         Me.checkBox5.TabIndex = 5
-        Me.checkBox5.Text = ResourceStrings.zo(-1846912882)
+        Me.checkBox5.Text = ResourceStrings.GetString(-1846912882)
         Me.checkBox5.UseVisualStyleBackColor = True
         '
         'checkBox6
         '
         Me.checkBox6.AutoSize = True
         Me.checkBox6.Location = New System.Drawing.Point(36, 294)
-        Me.checkBox6.Name = ResourceStrings.zo(-1846912880)
+        Me.checkBox6.Name = ResourceStrings.GetString(-1846912880)
         Me.checkBox6.Size = New System.Drawing.Size(142, 17)
         Me.checkBox6.TabIndex = 6
-        Me.checkBox6.Text = ResourceStrings.zo(-1846912800)
+        Me.checkBox6.Text = ResourceStrings.GetString(-1846912800)
         Me.checkBox6.UseVisualStyleBackColor = True
         '
         'c_Savesettings
         '
         Me.c_Savesettings.Location = New System.Drawing.Point(466, 366)
-        Me.c_Savesettings.Name = ResourceStrings.zo(-1846912831)
+        Me.c_Savesettings.Name = ResourceStrings.GetString(-1846912831)
         Me.c_Savesettings.Size = New System.Drawing.Size(84, 24)
         Me.c_Savesettings.TabIndex = 7
-        Me.c_Savesettings.Text = ResourceStrings.zo(-1846912212)
+        Me.c_Savesettings.Text = ResourceStrings.GetString(-1846912212)
         Me.c_Savesettings.UseVisualStyleBackColor = True
         '
         'c_cancelsettings
         '
         Me.c_cancelsettings.Location = New System.Drawing.Point(376, 366)
-        Me.c_cancelsettings.Name = ResourceStrings.zo(-1846912224)
+        Me.c_cancelsettings.Name = ResourceStrings.GetString(-1846912224)
         Me.c_cancelsettings.Size = New System.Drawing.Size(84, 24)
         Me.c_cancelsettings.TabIndex = 8
-        Me.c_cancelsettings.Text = ResourceStrings.zo(-1846907886)
+        Me.c_cancelsettings.Text = ResourceStrings.GetString(-1846907886)
         Me.c_cancelsettings.UseVisualStyleBackColor = True
         '
         'c_saveok
         '
         Me.c_saveok.Location = New System.Drawing.Point(286, 366)
-        Me.c_saveok.Name = ResourceStrings.zo(-1846912247)
+        Me.c_saveok.Name = ResourceStrings.GetString(-1846912247)
         Me.c_saveok.Size = New System.Drawing.Size(84, 24)
         Me.c_saveok.TabIndex = 9
-        Me.c_saveok.Text = ResourceStrings.zo(-1846912230)
+        Me.c_saveok.Text = ResourceStrings.GetString(-1846912230)
         Me.c_saveok.UseVisualStyleBackColor = True
         '
         'SignOnPanel
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class SettingsForm
         Me.SignOnPanel.Controls.Add(Me.checkBox6)
         Me.SignOnPanel.Controls.Add(Me.checkBox5)
         Me.SignOnPanel.Location = New System.Drawing.Point(120, 12)
-        Me.SignOnPanel.Name = ResourceStrings.zo(-1846912239)
+        Me.SignOnPanel.Name = ResourceStrings.GetString(-1846912239)
         Me.SignOnPanel.Size = New System.Drawing.Size(457, 348)
         Me.SignOnPanel.TabIndex = 10
         '
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class SettingsForm
         Me.BuddyIconsPanel.Controls.Add(Me.BuddyIconsGroup)
         Me.BuddyIconsPanel.Controls.Add(Me.BuddyIconsTitle)
         Me.BuddyIconsPanel.Location = New System.Drawing.Point(120, 11)
-        Me.BuddyIconsPanel.Name = ResourceStrings.zo(-1846912129)
+        Me.BuddyIconsPanel.Name = ResourceStrings.GetString(-1846912129)
         Me.BuddyIconsPanel.Size = New System.Drawing.Size(457, 349)
         Me.BuddyIconsPanel.TabIndex = 11
         Me.BuddyIconsPanel.Visible = False
@@ -270,11 +270,11 @@ Partial Public NotInheritable Class SettingsForm
         'BuddyActionsGroup
         '
         Me.BuddyActionsGroup.Location = New System.Drawing.Point(25, 249)
-        Me.BuddyActionsGroup.Name = ResourceStrings.zo(-1846912180)
+        Me.BuddyActionsGroup.Name = ResourceStrings.GetString(-1846912180)
         Me.BuddyActionsGroup.Size = New System.Drawing.Size(183, 97)
         Me.BuddyActionsGroup.TabIndex = 2
         Me.BuddyActionsGroup.TabStop = False
-        Me.BuddyActionsGroup.Text = ResourceStrings.zo(-1846912164)
+        Me.BuddyActionsGroup.Text = ResourceStrings.GetString(-1846912164)
         '
         'BuddyIconsGroup
         '
@@ -285,52 +285,52 @@ Partial Public NotInheritable Class SettingsForm
         Me.BuddyIconsGroup.Controls.Add(Me.IconPreviewBox)
         Me.BuddyIconsGroup.Controls.Add(Me.BuddyIconTree)
         Me.BuddyIconsGroup.Location = New System.Drawing.Point(25, 20)
-        Me.BuddyIconsGroup.Name = ResourceStrings.zo(-1846912072)
+        Me.BuddyIconsGroup.Name = ResourceStrings.GetString(-1846912072)
         Me.BuddyIconsGroup.Size = New System.Drawing.Size(183, 223)
         Me.BuddyIconsGroup.TabIndex = 1
         Me.BuddyIconsGroup.TabStop = False
-        Me.BuddyIconsGroup.Text = ResourceStrings.zo(-1846912120)
+        Me.BuddyIconsGroup.Text = ResourceStrings.GetString(-1846912120)
         '
         'ClearAllIconsButton
         '
         Me.ClearAllIconsButton.Location = New System.Drawing.Point(5, 193)
-        Me.ClearAllIconsButton.Name = ResourceStrings.zo(-1846912024)
+        Me.ClearAllIconsButton.Name = ResourceStrings.GetString(-1846912024)
         Me.ClearAllIconsButton.Size = New System.Drawing.Size(172, 23)
         Me.ClearAllIconsButton.TabIndex = 5
-        Me.ClearAllIconsButton.Text = ResourceStrings.zo(-1846912011)
+        Me.ClearAllIconsButton.Text = ResourceStrings.GetString(-1846912011)
         Me.ClearAllIconsButton.UseVisualStyleBackColor = True
         '
         'ClearIconButton
         '
         Me.ClearIconButton.Location = New System.Drawing.Point(102, 164)
-        Me.ClearIconButton.Name = ResourceStrings.zo(-1846912039)
+        Me.ClearIconButton.Name = ResourceStrings.GetString(-1846912039)
         Me.ClearIconButton.Size = New System.Drawing.Size(75, 23)
         Me.ClearIconButton.TabIndex = 4
-        Me.ClearIconButton.Text = ResourceStrings.zo(-1846912471)
+        Me.ClearIconButton.Text = ResourceStrings.GetString(-1846912471)
         Me.ClearIconButton.UseVisualStyleBackColor = True
         '
         'BrowseIconButton
         '
         Me.BrowseIconButton.Location = New System.Drawing.Point(102, 135)
-        Me.BrowseIconButton.Name = ResourceStrings.zo(-1846912451)
+        Me.BrowseIconButton.Name = ResourceStrings.GetString(-1846912451)
         Me.BrowseIconButton.Size = New System.Drawing.Size(75, 23)
         Me.BrowseIconButton.TabIndex = 3
-        Me.BrowseIconButton.Text = ResourceStrings.zo(-1846912500)
+        Me.BrowseIconButton.Text = ResourceStrings.GetString(-1846912500)
         Me.BrowseIconButton.UseVisualStyleBackColor = True
         '
         'IconHintLabel
         '
         Me.IconHintLabel.AutoSize = True
         Me.IconHintLabel.Location = New System.Drawing.Point(3, 116)
-        Me.IconHintLabel.Name = ResourceStrings.zo(-1846907537)
+        Me.IconHintLabel.Name = ResourceStrings.GetString(-1846907537)
         Me.IconHintLabel.Size = New System.Drawing.Size(145, 13)
         Me.IconHintLabel.TabIndex = 2
-        Me.IconHintLabel.Text = ResourceStrings.zo(-1846912484)
+        Me.IconHintLabel.Text = ResourceStrings.GetString(-1846912484)
         '
         'IconPreviewBox
         '
         Me.IconPreviewBox.Location = New System.Drawing.Point(5, 135)
-        Me.IconPreviewBox.Name = ResourceStrings.zo(-1846912392)
+        Me.IconPreviewBox.Name = ResourceStrings.GetString(-1846912392)
         Me.IconPreviewBox.Size = New System.Drawing.Size(48, 48)
         Me.IconPreviewBox.TabIndex = 1
         Me.IconPreviewBox.TabStop = False
@@ -338,9 +338,9 @@ Partial Public NotInheritable Class SettingsForm
         'BuddyIconTree
         '
         Me.BuddyIconTree.Location = New System.Drawing.Point(6, 19)
-        Me.BuddyIconTree.Name = ResourceStrings.zo(-1846912443)
-        tn3.Name = ResourceStrings.zo(-1846912427)
-        tn3.Text = ResourceStrings.zo(-1846911266)
+        Me.BuddyIconTree.Name = ResourceStrings.GetString(-1846912443)
+        tn3.Name = ResourceStrings.GetString(-1846912427)
+        tn3.Text = ResourceStrings.GetString(-1846911266)
         Me.BuddyIconTree.Nodes.AddRange(New System.Windows.Forms.TreeNode() {tn3})
         Me.BuddyIconTree.ShowLines = False
         Me.BuddyIconTree.Size = New System.Drawing.Size(171, 91)
@@ -349,22 +349,23 @@ Partial Public NotInheritable Class SettingsForm
         'BuddyIconsTitle
         '
         Me.BuddyIconsTitle.AutoSize = True
-        Me.BuddyIconsTitle.Font = New System.Drawing.Font(ResourceStrings.zo(-1846908443), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BuddyIconsTitle.Font = New System.Drawing.Font(ResourceStrings.GetString(-1846908443), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.BuddyIconsTitle.Location = New System.Drawing.Point(3, 1)
-        Me.BuddyIconsTitle.Name = ResourceStrings.zo(-1846907526)
+        Me.BuddyIconsTitle.Name = ResourceStrings.GetString(-1846907526)
         Me.BuddyIconsTitle.Size = New System.Drawing.Size(77, 13)
         Me.BuddyIconsTitle.TabIndex = 0
-        Me.BuddyIconsTitle.Text = ResourceStrings.zo(-1846912645)
+        Me.BuddyIconsTitle.Text = ResourceStrings.GetString(-1846912645)
         '
         'IconFileDialog
         '
-        Me.IconFileDialog.Filter = ResourceStrings.zo(-1846912343)
+        ' The placeholder of the hidden filter has no pattern part, so the image pattern follows it.
+        Me.IconFileDialog.Filter = ResourceStrings.GetString(-1846912343) & "|*.bmp;*.gif;*.jpg;*.png;*.ico"
         '
         'ImChatPanel
         '
         Me.ImChatPanel.Controls.Add(Me.ImChatOptionsGroup)
         Me.ImChatPanel.Location = New System.Drawing.Point(120, 11)
-        Me.ImChatPanel.Name = ResourceStrings.zo(-1846912380)
+        Me.ImChatPanel.Name = ResourceStrings.GetString(-1846912380)
         Me.ImChatPanel.Size = New System.Drawing.Size(457, 349)
         Me.ImChatPanel.TabIndex = 12
         Me.ImChatPanel.Visible = False
@@ -380,90 +381,90 @@ Partial Public NotInheritable Class SettingsForm
         Me.ImChatOptionsGroup.Controls.Add(Me.ImChatOption2)
         Me.ImChatOptionsGroup.Controls.Add(Me.ImChatOption1)
         Me.ImChatOptionsGroup.Location = New System.Drawing.Point(8, 24)
-        Me.ImChatOptionsGroup.Name = ResourceStrings.zo(-1846912363)
+        Me.ImChatOptionsGroup.Name = ResourceStrings.GetString(-1846912363)
         Me.ImChatOptionsGroup.Size = New System.Drawing.Size(200, 265)
         Me.ImChatOptionsGroup.TabIndex = 0
         Me.ImChatOptionsGroup.TabStop = False
-        Me.ImChatOptionsGroup.Text = ResourceStrings.zo(-1846912283)
+        Me.ImChatOptionsGroup.Text = ResourceStrings.GetString(-1846912283)
         '
         'LogConversationsCheckBox
         '
         Me.LogConversationsCheckBox.AutoSize = True
         Me.LogConversationsCheckBox.Location = New System.Drawing.Point(11, 228)
-        Me.LogConversationsCheckBox.Name = ResourceStrings.zo(-1846912267)
+        Me.LogConversationsCheckBox.Name = ResourceStrings.GetString(-1846912267)
         Me.LogConversationsCheckBox.Size = New System.Drawing.Size(136, 17)
         Me.LogConversationsCheckBox.TabIndex = 7
-        Me.LogConversationsCheckBox.Text = ResourceStrings.zo(-1846912317)
+        Me.LogConversationsCheckBox.Text = ResourceStrings.GetString(-1846912317)
         Me.LogConversationsCheckBox.UseVisualStyleBackColor = True
         '
         'ImChatOption11
         '
         Me.ImChatOption11.AutoSize = True
         Me.ImChatOption11.Location = New System.Drawing.Point(11, 205)
-        Me.ImChatOption11.Name = ResourceStrings.zo(-1846913756)
+        Me.ImChatOption11.Name = ResourceStrings.GetString(-1846913756)
         Me.ImChatOption11.Size = New System.Drawing.Size(120, 17)
         Me.ImChatOption11.TabIndex = 6
-        Me.ImChatOption11.Text = ResourceStrings.zo(-1846913741)
+        Me.ImChatOption11.Text = ResourceStrings.GetString(-1846913741)
         Me.ImChatOption11.UseVisualStyleBackColor = True
         '
         'ImChatOption10
         '
         Me.ImChatOption10.AutoSize = True
         Me.ImChatOption10.Location = New System.Drawing.Point(11, 169)
-        Me.ImChatOption10.Name = ResourceStrings.zo(-1846913764)
+        Me.ImChatOption10.Name = ResourceStrings.GetString(-1846913764)
         Me.ImChatOption10.Size = New System.Drawing.Size(166, 30)
         Me.ImChatOption10.TabIndex = 5
-        Me.ImChatOption10.Text = ResourceStrings.zo(-1846913685)
+        Me.ImChatOption10.Text = ResourceStrings.GetString(-1846913685)
         Me.ImChatOption10.UseVisualStyleBackColor = True
         '
         'ImChatOption9
         '
         Me.ImChatOption9.AutoSize = True
         Me.ImChatOption9.Location = New System.Drawing.Point(11, 120)
-        Me.ImChatOption9.Name = ResourceStrings.zo(-1846913623)
+        Me.ImChatOption9.Name = ResourceStrings.GetString(-1846913623)
         Me.ImChatOption9.Size = New System.Drawing.Size(140, 43)
         Me.ImChatOption9.TabIndex = 4
-        Me.ImChatOption9.Text = ResourceStrings.zo(-1846913607)
+        Me.ImChatOption9.Text = ResourceStrings.GetString(-1846913607)
         Me.ImChatOption9.UseVisualStyleBackColor = True
         '
         'ImChatOption8
         '
         Me.ImChatOption8.AutoSize = True
         Me.ImChatOption8.Location = New System.Drawing.Point(11, 97)
-        Me.ImChatOption8.Name = ResourceStrings.zo(-1846913588)
+        Me.ImChatOption8.Name = ResourceStrings.GetString(-1846913588)
         Me.ImChatOption8.Size = New System.Drawing.Size(143, 17)
         Me.ImChatOption8.TabIndex = 3
-        Me.ImChatOption8.Text = ResourceStrings.zo(-1846913572)
+        Me.ImChatOption8.Text = ResourceStrings.GetString(-1846913572)
         Me.ImChatOption8.UseVisualStyleBackColor = True
         '
         'ImChatOption7
         '
         Me.ImChatOption7.AutoSize = True
         Me.ImChatOption7.Location = New System.Drawing.Point(11, 74)
-        Me.ImChatOption7.Name = ResourceStrings.zo(-1846913988)
+        Me.ImChatOption7.Name = ResourceStrings.GetString(-1846913988)
         Me.ImChatOption7.Size = New System.Drawing.Size(134, 17)
         Me.ImChatOption7.TabIndex = 2
-        Me.ImChatOption7.Text = ResourceStrings.zo(-1846914036)
+        Me.ImChatOption7.Text = ResourceStrings.GetString(-1846914036)
         Me.ImChatOption7.UseVisualStyleBackColor = True
         '
         'ImChatOption2
         '
         Me.ImChatOption2.AutoSize = True
         Me.ImChatOption2.Location = New System.Drawing.Point(11, 51)
-        Me.ImChatOption2.Name = ResourceStrings.zo(-1846905903)
+        Me.ImChatOption2.Name = ResourceStrings.GetString(-1846905903)
         Me.ImChatOption2.Size = New System.Drawing.Size(120, 17)
         Me.ImChatOption2.TabIndex = 1
-        Me.ImChatOption2.Text = ResourceStrings.zo(-1846914032)
+        Me.ImChatOption2.Text = ResourceStrings.GetString(-1846914032)
         Me.ImChatOption2.UseVisualStyleBackColor = True
         '
         'ImChatOption1
         '
         Me.ImChatOption1.AutoSize = True
         Me.ImChatOption1.Location = New System.Drawing.Point(11, 28)
-        Me.ImChatOption1.Name = ResourceStrings.zo(-1846905885)
+        Me.ImChatOption1.Name = ResourceStrings.GetString(-1846905885)
         Me.ImChatOption1.Size = New System.Drawing.Size(139, 17)
         Me.ImChatOption1.TabIndex = 0
-        Me.ImChatOption1.Text = ResourceStrings.zo(-1846913930)
+        Me.ImChatOption1.Text = ResourceStrings.GetString(-1846913930)
         Me.ImChatOption1.UseVisualStyleBackColor = True
         '
         'SettingsForm
@@ -482,8 +483,8 @@ Partial Public NotInheritable Class SettingsForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = ResourceStrings.zo(-1846913961)
-        Me.Text = ResourceStrings.zo(-1846913888)
+        Me.Name = ResourceStrings.GetString(-1846913961)
+        Me.Text = ResourceStrings.GetString(-1846913888)
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)

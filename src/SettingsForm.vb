@@ -17,9 +17,9 @@ Public NotInheritable Class SettingsForm
         'Initialize panels
         PanelCollection = New Collection
         ' The list handler needs this collection, built on Load.
-        PanelCollection.Add(SignOnPanel, ResourceStrings.zo(-1846912762))
-        PanelCollection.Add(BuddyIconsPanel, ResourceStrings.zo(-1846912645))
-        PanelCollection.Add(ImChatPanel, ResourceStrings.zo(-1846912748))
+        PanelCollection.Add(SignOnPanel, ResourceStrings.GetString(-1846912762))
+        PanelCollection.Add(BuddyIconsPanel, ResourceStrings.GetString(-1846912645))
+        PanelCollection.Add(ImChatPanel, ResourceStrings.GetString(-1846912748))
     End Sub
 
     Private Sub c_cancelsettings_Click(sender As System.Object, e As System.EventArgs) Handles c_cancelsettings.Click
@@ -65,7 +65,7 @@ Public NotInheritable Class SettingsForm
             Dim l As System.Drawing.Bitmap = CType(System.Drawing.Image.FromFile(Me.IconFileDialog.FileName), System.Drawing.Bitmap)
             ' Oversized images only raise a warning.
             If l.Width > 14 Or l.Height > 14 Then
-                MsgBox(ResourceStrings.zo(-1846913892))
+                MsgBox(ResourceStrings.GetString(-1846913892))
             End If
         End If
     End Sub
