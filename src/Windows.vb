@@ -79,7 +79,7 @@ Public Class ConversationWindow
     End Sub
 
     Private Sub Closed_(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        If AppState.MessagingWindow._openChats.Contains(ScreenName) Then AppState.MessagingWindow._openChats.Remove(ScreenName)
+        If ScreenName IsNot Nothing AndAlso AppState.MessagingWindow._openChats.Contains(ScreenName) Then AppState.MessagingWindow._openChats.Remove(ScreenName)
     End Sub
 End Class
 

@@ -1,13 +1,15 @@
 ''' <summary>
-''' Runs test bodies on one UI thread that owns every window of the program, signs users on
-''' against the server stand-in, and waits while that thread handles its messages.
+''' Runs test bodies on one UI thread that owns every window of the program, with the program
+''' loaded and the server stand-in started, and waits while that thread handles its messages.
 ''' </summary>
 Public Module Ui
     Private _marshal As Form
     Public Server As OscarServer
     Public DataFolder As String
+    ''' <summary>What message boxes said (title, a tab, text); each is closed when seen.</summary>
+    Public ReadOnly Dialogs As New List(Of String)
+    Private WithEvents _dialogTimer As System.Windows.Forms.Timer
 
-    ''' <summary>Runs the body on the UI thread, with the program loaded and the stand-in started.</summary>
     Public Sub Run(ByVal body As Action)
         If _marshal Is Nothing Then
             Dim ready As New ManualResetEvent(False)
@@ -33,6 +35,8 @@ Public Module Ui
     End Sub
 
     Private Sub Start()
+        _dialogTimer = New System.Windows.Forms.Timer With {.Interval = 30}
+        _dialogTimer.Start()
         Server = New OscarServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "accounts.txt"))
         Server.Start("127.0.0.1", 0)
         DataFolder = Path.Combine(Path.GetTempPath(), "apptests-" & Guid.NewGuid().ToString("N"))
@@ -40,6 +44,23 @@ Public Module Ui
         AppState.UserPreferences.hi = "127.0.0.1"
         AppState.UserPreferences.hj = Server.Port
     End Sub
+
+    Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs) Handles _dialogTimer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dialogs.Add(f.Text & vbTab & Field(Of String)(f, "msgbox_text"))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Waits for a message box and gives what it said.</summary>
+    Public Function NextDialog() As String
+        Assert.True(WaitFor(Function() Dialogs.Count > 0), "no message box")
+        Dim d As String = Dialogs(0)
+        Dialogs.RemoveAt(0)
+        Return d
+    End Function
 
     ''' <summary>Handles the UI thread's messages until the condition holds; false after the time.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
@@ -63,7 +84,7 @@ Public Module Ui
         Return CType(If(p IsNot Nothing, p.GetValue(target), target.GetType().GetField(name, flags).GetValue(target)), T)
     End Function
 
-    ''' <summary>Signs on through the login window, as the sign-on button does.</summary>
+    ''' <summary>Signs on through the login window, as its sign-on button does.</summary>
     Public Sub SignOn(ByVal name As String, ByVal password As String)
         Dim login As LoginForm = AppState.ConnectionWindow
         login.Show()
@@ -72,16 +93,80 @@ Public Module Ui
         Call_(login, "c_signon_Click", login, EventArgs.Empty)
     End Sub
 
-    Public Function Tree() As TreeView
-        Return AppState.MessagingWindow.ContactsTree
+    Public Sub SignOnAndWait(ByVal name As String, ByVal password As String)
+        SignOn(name, password)
+        Assert.True(WaitFor(Function() AppState.MessagingWindow.Visible))
+    End Sub
+
+    Public Sub SignOff()
+        Call_(AppState.MessagingWindow, "menuSignOffClick", Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The tree as "group:buddy,buddy" texts joined by " | ".</summary>
+    Public Function TreeText() As String
+        Return String.Join(" | ", AppState.MessagingWindow.ContactsTree.Nodes.Cast(Of TreeNode)().Select(Function(g) g.Text & ":" & String.Join(",", g.Nodes.Cast(Of TreeNode)().Select(Function(b) b.Text))))
     End Function
 
-    ''' <summary>The tree's node texts as "group: buddy, buddy" lines.</summary>
-    Public Function TreeText() As String
-        Return String.Join(" | ", Tree().Nodes.Cast(Of TreeNode)().Select(Function(g) g.Text & ":" & String.Join(",", g.Nodes.Cast(Of TreeNode)().Select(Function(b) b.Text))))
-    End Function
+    ''' <summary>Selects a node of the buddy list by its text.</summary>
+    Public Sub Select_(ByVal text As String)
+        Dim tree As TreeView = AppState.MessagingWindow.ContactsTree
+        tree.SelectedNode = tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)().Concat({g})).First(Function(n) n.Text = text)
+    End Sub
 
     Public Function OpenForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
 End Module
+
+''' <summary>
+''' Another user, signed on through the protocol itself, for what the program sends and receives.
+''' </summary>
+Public Class RawClient
+    Public ReadOnly Link As FlapStream
+    Private ReadOnly _snacs As New List(Of String)
+
+    Public Sub New(ByVal name As String, ByVal password As String)
+        Dim auth As New FlapStream("127.0.0.1", Ui.Server.Port)
+        NextFrame(auth)
+        auth.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(1, name) & FlapStream.Tlv(2, PasswordEncoder.cy(password)))
+        Dim r As New PacketReader
+        r.dj(NextFrame(auth))
+        auth.Close()
+        Link = New FlapStream("127.0.0.1", Ui.Server.Port)
+        NextFrame(Link)
+        Link.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(6, FlapStream.ReadTlvs(r)(6)))
+        Send(New PacketWriter(1, 2))
+        WaitSnac(1, 3)
+    End Sub
+
+    Private Shared Function NextFrame(ByVal link As FlapStream) As String
+        Dim frames As New List(Of KeyValuePair(Of Integer, String))
+        Assert.True(Ui.WaitFor(Function()
+                                   frames.AddRange(link.Read())
+                                   Return frames.Count > 0
+                               End Function))
+        Return frames(0).Value
+    End Function
+
+    Public Sub Send(ByVal w As PacketWriter)
+        Link.Send(2, w.MakeBuffer(False))
+    End Sub
+
+    ''' <summary>Waits for a SNAC of this family and subtype and gives its body; Nothing after the time.</summary>
+    Public Function WaitSnac(ByVal family As Integer, ByVal subtype As Integer, Optional ByVal ms As Integer = 5000) As String
+        Dim head As String = PasswordEncoder.cw(family) & PasswordEncoder.cw(subtype)
+        Dim found As String = Nothing
+        Ui.WaitFor(Function()
+                       _snacs.AddRange(Link.Read().Where(Function(f) f.Key = 2).Select(Function(f) f.Value))
+                       found = _snacs.FirstOrDefault(Function(s) s.StartsWith(head))
+                       Return found IsNot Nothing
+                   End Function, ms)
+        If found Is Nothing Then Return Nothing
+        _snacs.Remove(found)
+        Return found.Substring(10)
+    End Function
+
+    Public Sub Close()
+        Link.Close()
+    End Sub
+End Class

@@ -1,0 +1,96 @@
+Public Class StartTests
+    Private Shared Function Reloaded() As UserPreferences
+        Return New UserPreferences(Path.Combine(Ui.DataFolder, "preferences.txt"))
+    End Function
+
+    <Fact>
+    Public Sub LoginWindowShowsCaptionsSavedNameVersionAndSavedPasswordText()
+        Ui.Run(Sub()
+                   AppState.UserPreferences.hk = "bob"
+                   AppState.UserPreferences.hl = PasswordEncoder.cy("bob123")
+                   AppState.UserPreferences.hr(True)
+                   AppState.UserPreferences = Reloaded()
+                   Dim login As New LoginForm()
+                   login.Show()
+                   Assert.Equal("Sign On", login.Text)
+                   Assert.Equal("Save password", login.SavePasswordCheck.Text)
+                   Assert.Equal("bob", Ui.Field(Of ComboBox)(login, "b_screennames").Text)
+                   Assert.Equal(AppState.SystemMessages.GetMessage(6), Ui.Field(Of TextBox)(login, "t_passw").Text)
+                   Assert.Contains(Application.ProductVersion, Ui.Field(Of Label)(login, "l_verx").Text)
+                   login.Hide()
+                   AppState.UserPreferences.hr(False)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSaveOkAndCancel()
+        Ui.Run(Sub()
+                   Dim port As Integer = AppState.UserPreferences.hj
+                   Dim s As New SettingsForm()
+                   s.Show()
+                   Dim host As TextBox = Ui.Field(Of TextBox)(s, "t_serverhost")
+                   Dim portBox As TextBox = Ui.Field(Of TextBox)(s, "t_serverport")
+                   Assert.Equal(CStr(port), portBox.Text)
+                   host.Text = "example.test"
+                   portBox.Text = "12ab"
+                   Ui.Call_(s, "c_Savesettings_Click", Nothing, EventArgs.Empty)
+                   Assert.Equal("example.test", Reloaded().hi)
+                   Assert.Equal(12, Reloaded().hj)
+                   host.Text = "other.test"
+                   Ui.Call_(s, "c_cancelsettings_Click", Nothing, EventArgs.Empty)
+                   Assert.True(s.IsDisposed)
+                   Assert.Equal("example.test", Reloaded().hi)
+                   s = New SettingsForm()
+                   s.Show()
+                   Assert.Equal("12", Ui.Field(Of TextBox)(s, "t_serverport").Text)
+                   Ui.Field(Of TextBox)(s, "t_serverhost").Text = "127.0.0.1"
+                   Ui.Field(Of TextBox)(s, "t_serverport").Text = CStr(port)
+                   Ui.Call_(s, "c_saveok_Click", Nothing, EventArgs.Empty)
+                   Assert.True(s.IsDisposed)
+                   Assert.Equal(port, Reloaded().hj)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsPageListShowsEachPage()
+        Ui.Run(Sub()
+                   Dim s As New SettingsForm()
+                   s.Show()
+                   Dim list As ListBox = Ui.Field(Of ListBox)(s, "lb_SettingItems")
+                   list.SelectedItem = ResourceStrings.GetString(-1846912645)
+                   Assert.True(Ui.Field(Of Panel)(s, "BuddyIconsPanel").Visible)
+                   Assert.False(Ui.Field(Of Panel)(s, "SignOnPanel").Visible)
+                   list.SelectedItem = ResourceStrings.GetString(-1846912762)
+                   Assert.True(Ui.Field(Of Panel)(s, "SignOnPanel").Visible)
+                   Assert.False(Ui.Field(Of Panel)(s, "BuddyIconsPanel").Visible)
+                   s.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EveryWindowOpens()
+        Ui.Run(Sub()
+                   Dim buddyList As BuddyListForm = AppState.MessagingWindow
+                   AppState.ConnectionWindow.Show()
+                   buddyList.Show()
+                   Assert.Equal(AppState.SystemMessages.GetMessage(7), Ui.Field(Of ToolStripMenuItem)(buddyList, "SystemMenu").Text)
+                   Assert.Equal(AppState.SystemMessages.GetMessage(23), Ui.Field(Of ToolStripMenuItem)(buddyList, "SendGreetingMainItem").Text)
+                   Assert.Contains("Welcome", Ui.Field(Of ScrollingLabel)(buddyList, "RssTicker").TickerText)
+                   Dim offset As Integer = Ui.Field(Of ScrollingLabel)(buddyList, "RssTicker").TickerOffset
+                   Assert.True(Ui.WaitFor(Function() Ui.Field(Of ScrollingLabel)(buddyList, "RssTicker").TickerOffset <> offset))
+                   buddyList.Hide()
+                   Dim invite As New InviteForm()
+                   invite.Show()
+                   Assert.StartsWith(ResourceStrings.GetString(-1846908603), Ui.Field(Of TextBox)(invite, "ChatRoomNameBox").Text)
+                   Dim chat As New ChatForm2()
+                   chat.Show()
+                   chat.Hide()
+                   For Each f As Form In New Form() {invite, New ContactsForm(), New AwayMessageForm(), New InfoForm(), New ConversationWindow(), New ChatWindow("x", "y"), New MessageWindow(), New ExitPromptForm(), New AddBuddyForm(), New SignOnWindow()}
+                       f.Show()
+                       Application.DoEvents()
+                       Assert.True(f.Visible)
+                       f.Close()
+                   Next
+               End Sub)
+    End Sub
+End Class
