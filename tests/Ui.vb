@@ -1,3 +1,6 @@
+' The tests share one program and one UI thread, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs test bodies on one UI thread that owns every window of the program, with the program
 ''' loaded and the server stand-in started, and waits while that thread handles its messages.

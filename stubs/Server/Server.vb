@@ -218,6 +218,7 @@ Public Class OscarServer
                 c.Name = _cookies(cookie)
                 _cookies.Remove(cookie)
                 If _sessions.ContainsKey(c.Name) Then _sessions(c.Name).Socket.Close()
+                _sessions(c.Name) = c
                 Send(c, 2, Snac(1, 3, W(0) & W(0), W(1) & W(2) & W(3) & W(4) & W(&HD) & W(&H13)))
             ElseIf _chatCookies.ContainsKey(cookie) Then
                 c.Name = _chatCookies(cookie)(0)
@@ -256,7 +257,6 @@ Public Class OscarServer
                 Dim items As List(Of Item) = Accounts(c.Name).Items
                 Send(c, 2, Snac(&H13, 6, requestId, ChrW(0) & W(items.Count) & String.Concat(items.Select(Function(i) W(i.Name.Length) & i.Name & W(i.GroupId) & W(i.ItemId) & W(i.Type) & W(0))) & W(0) & W(0)))
             Case &H102
-                _sessions(c.Name) = c
                 Notify(c.Name, &HB)
                 For Each buddy As Item In Accounts(c.Name).Items.Where(Function(i) i.Type = 0 AndAlso _sessions.ContainsKey(i.Name))
                     Send(c, 2, Snac(3, &HB, W(0) & W(0), UserInfo(_sessions(buddy.Name).Name)))
