@@ -57,12 +57,12 @@ Public Class ContactsForm
             Dim mS() As String = Split(CStr(mR.Tag), ";")
             ' A node with no Tag splits to a single empty field and is ignored.
             If mS.Length > 1 Then
-                If mS(0) = "Buddy" Then
+                If mS(0) = "Group" Then
                     AppState.Connection.ContactGroups.SendContactChange(mS(2), CInt(mS(1)), 0, 1)
                     T_ContactsList.SelectedNode.Remove()
                 End If
 
-                If mS(0) = "Group" Then
+                If mS(0) = "Buddy" Then
                     AppState.Connection.ContactGroups.SendContactChange(mS(3), CInt(mS(2)), CInt(mS(1)), 0)
                     T_ContactsList.SelectedNode.Remove()
                 End If

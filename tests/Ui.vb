@@ -11,6 +11,8 @@ Public Module Ui
     Public DataFolder As String
     ''' <summary>What message boxes said (title, a tab, text); each is closed when seen.</summary>
     Public ReadOnly Dialogs As New List(Of String)
+    ''' <summary>What input boxes are answered with, in turn; an input box with none is cancelled.</summary>
+    Public ReadOnly InputAnswers As New Queue(Of String)
     Private WithEvents _dialogTimer As System.Windows.Forms.Timer
 
     Public Sub Run(ByVal body As Action)
@@ -53,6 +55,9 @@ Public Module Ui
             If f.GetType().Name = "MessageBoxForm" Then
                 Dialogs.Add(f.Text & vbTab & Field(Of String)(f, "msgbox_text"))
                 f.Close()
+            ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso f.Controls.OfType(Of TextBox)().Any() Then
+                If InputAnswers.Count > 0 Then f.Controls.OfType(Of TextBox)().First().Text = InputAnswers.Dequeue()
+                f.Controls.OfType(Of Button)().First(Function(b) b.Text = If(f.Controls.OfType(Of TextBox)().First().Text = String.Empty, "Cancel", "OK")).PerformClick()
             End If
         Next
     End Sub
