@@ -41,6 +41,7 @@ Public Class ConversationWindow
         Controls.Add(TypingLabel)
         Controls.Add(compose)
         Controls.Add(_header)
+        ActiveControl = ComposeBox
     End Sub
 
     Public Function GetHeaderLabel() As Label

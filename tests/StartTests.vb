@@ -52,6 +52,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub BrowseWarnsOnlyForAnImageOver14Pixels()
+        Ui.Run(Sub()
+                   Dim s As New SettingsForm()
+                   s.Show()
+                   For Each size As Size In {New Size(14, 14), New Size(15, 10)}
+                       Ui.FileAnswer = Path.Combine(Ui.DataFolder, size.Width & ".png")
+                       Directory.CreateDirectory(Ui.DataFolder)
+                       Call New Bitmap(size.Width, size.Height).Save(Ui.FileAnswer, Imaging.ImageFormat.Png)
+                       Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
+                   Next
+                   Assert.EndsWith(vbTab & ResourceStrings.GetString(-1846913892), Ui.NextDialog())
+                   Assert.Empty(Ui.Dialogs)
+                   s.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SettingsPageListShowsEachPage()
         Ui.Run(Sub()
                    Dim s As New SettingsForm()

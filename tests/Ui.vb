@@ -13,6 +13,8 @@ Public Module Ui
     Public ReadOnly Dialogs As New List(Of String)
     ''' <summary>What input boxes are answered with, in turn; an input box with none is cancelled.</summary>
     Public ReadOnly InputAnswers As New Queue(Of String)
+    ''' <summary>The file that file dialogs pick.</summary>
+    Public FileAnswer As String
     Private WithEvents _dialogTimer As System.Windows.Forms.Timer
 
     Public Sub Run(ByVal body As Action)
@@ -54,6 +56,9 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
                 Dialogs.Add(f.Text & vbTab & Field(Of String)(f, "msgbox_text"))
+                f.Close()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                Field(Of FileDialog)(f, "owner").FileName = FileAnswer
                 f.Close()
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso f.Controls.OfType(Of TextBox)().Any() Then
                 If InputAnswers.Count > 0 Then f.Controls.OfType(Of TextBox)().First().Text = InputAnswers.Dequeue()
