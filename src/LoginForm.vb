@@ -97,6 +97,8 @@ Public NotInheritable Class LoginForm
         If AppState.UserPreferences.hk <> [String].Empty Then
             b_screennames.Text = AppState.UserPreferences.hk
         End If
+        SavePasswordCheck.Checked = AppState.UserPreferences.SavePassword
+        AutoLoginCheck.Checked = AppState.UserPreferences.hn
         l_verx.Text = "Model Versiyon: " + Application.ProductVersion
 
         READ_XML = New Bootstrapper()

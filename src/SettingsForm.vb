@@ -13,6 +13,8 @@ Public NotInheritable Class SettingsForm
     Private Sub frmSettingsNew_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         t_serverhost.Text = AppState.UserPreferences.hi
         t_serverport.Text = CStr(AppState.UserPreferences.hj)
+        SavePasswordCheckBox.Checked = AppState.UserPreferences.SavePassword
+        AutoSignOnCheckBox.Checked = AppState.UserPreferences.hn
 
         'Initialize panels
         PanelCollection = New Collection

@@ -37,6 +37,12 @@ Public Class UserPreferences
         Next
     End Sub
 
+    Public ReadOnly Property SavePassword As Boolean
+        Get
+            Return _savePassword
+        End Get
+    End Property
+
     Public ReadOnly Property GroupCollapsed As Boolean
         Get
             Return _groupCollapsed

@@ -42,7 +42,16 @@ Public Class StartTests
                    Assert.Equal("example.test", Reloaded().hi)
                    s = New SettingsForm()
                    s.Show()
+                   s.SavePasswordCheckBox.Checked = True
+                   Ui.Call_(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
+                   s.Close()
+                   s = New SettingsForm()
+                   s.Show()
                    Assert.Equal("12", Ui.Field(Of TextBox)(s, "t_serverport").Text)
+                   Assert.True(s.SavePasswordCheckBox.Checked)
+                   Assert.False(s.AutoSignOnCheckBox.Checked)
+                   s.SavePasswordCheckBox.Checked = False
+                   Ui.Call_(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
                    Ui.Field(Of TextBox)(s, "t_serverhost").Text = "127.0.0.1"
                    Ui.Field(Of TextBox)(s, "t_serverport").Text = CStr(port)
                    Ui.Call_(s, "c_saveok_Click", Nothing, EventArgs.Empty)
