@@ -65,8 +65,10 @@ Public Class StartTests
         Ui.Run(Sub()
                    Dim s As New SettingsForm()
                    s.Show()
+                   ' No image files where the dialog opens: Mono's dialog can hang closing while it draws thumbnails.
+                   s.IconFileDialog.InitialDirectory = Directory.CreateDirectory(Path.Combine(Ui.DataFolder, "empty")).FullName
                    For Each size As Size In {New Size(14, 14), New Size(15, 10)}
-                       Ui.FileAnswer = Path.Combine(Ui.DataFolder, size.Width & ".png")
+                       Ui.FileAnswer = Path.Combine(Ui.DataFolder, size.Width & ".bin")
                        Directory.CreateDirectory(Ui.DataFolder)
                        Call New Bitmap(size.Width, size.Height).Save(Ui.FileAnswer, Imaging.ImageFormat.Png)
                        Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)

@@ -7,6 +7,9 @@
 ''' </summary>
 Public Module Ui
     Private _marshal As Form
+    Private _failed As Boolean
+    ' Ends the process at once with the tests' result: Mono's own shutdown can hang on the windows left open.
+    Private Declare Sub ExitNow Lib "libc" Alias "_exit" (ByVal code As Integer)
     Public Server As OscarServer
     Public DataFolder As String
     ''' <summary>What message boxes said (title, a tab, text); each is closed when seen.</summary>
@@ -28,6 +31,10 @@ Public Module Ui
                                 End Sub) With {.IsBackground = True}
             t.Start()
             ready.WaitOne()
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                               Console.Out.Flush()
+                                                               ExitNow(If(_failed, 1, Environment.ExitCode))
+                                                           End Sub
             _marshal.Invoke(New Action(AddressOf Start))
         End If
         Dim failure As Exception = Nothing
@@ -36,6 +43,7 @@ Public Module Ui
                                            body()
                                        Catch ex As Exception
                                            failure = ex
+                                           _failed = True
                                        End Try
                                    End Sub))
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
