@@ -115,7 +115,6 @@ End Module
 Public Class SessionReset
     Public Sub fj()
         AppState.ContactData.Entries.Clear()
-        AppState.Connection.Online.Clear()
         AppState.MessagingWindow.ContactsTree.Nodes.Clear()
         AppState.MessagingWindow.FillAwayMenu()
     End Sub
