@@ -81,12 +81,12 @@ Public Module AppState
     End Function
 
     ''' <summary>
-    ''' Reads the markup that ChatForm2.sendbuddymessage writes (style letters, back colour, face,
-    ''' fore colour, text) and appends the text with that style and fore colour.
+    ''' Reads the markup that ChatForm2.sendbuddymessage writes (fore colour, back colour, face,
+    ''' style tags, text) and appends the text with that style and fore colour.
     ''' </summary>
     Public Sub _ParseMsg(ByVal text As String, ByVal box As RichTextBox)
         Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(text, _
-            "<SUP><FONT COLOR=""(?<s>[BIU]*)"">(?<back>[0-9A-F]*)"" BACK=""(FACE=""(?<face>[^""]*))?"" SIZE=""3""><(?<fore>[0-9A-F]{6})>(?<text>.*)</[^>]*></FONT></SUP>", _
+            "<SUP><FONT COLOR=""(?<fore>[0-9A-F]{6})"" BACK=""(?<back>[0-9A-F]*)""( FACE=""(?<face>[^""]*)"")? SIZE=""3"">(?<s>(<[BIU]>)*)(?<text>.*?)(</[BIU]>)*</FONT></SUP>", _
             System.Text.RegularExpressions.RegexOptions.Singleline)
         box.SelectionStart = box.TextLength
         If m.Success Then

@@ -84,29 +84,29 @@ Public Class ChatForm2
         ' The default family "Segoe UI" is sent with no FACE part, so it must match the default
         ' set in Form1_Load.
         If selectedFontFamily <> "Segoe UI" Then
-            str_font = "FACE=""" & selectedFontFamily & ""
+            str_font = " FACE=""" & selectedFontFamily & """"
         End If
 
         If selectedBold = True Then
-            str_font_prelim += "B"
-            str_font_attr_prelim += ""
+            str_font_prelim += "<B>"
+            str_font_attr_prelim = "</B>" & str_font_attr_prelim
         End If
 
         If selectedItalic = True Then
-            str_font_prelim += "I"
-            str_font_attr_prelim += ""
+            str_font_prelim += "<I>"
+            str_font_attr_prelim = "</I>" & str_font_attr_prelim
         End If
 
         If selectedUnderline = True Then
-            str_font_prelim += "U"
-            str_font_attr_prelim += ""
+            str_font_prelim += "<U>"
+            str_font_attr_prelim = "</U>" & str_font_attr_prelim
         End If
 
         ' The typed text is sent between this opening markup and the closing tags built below.
-        msgText = "<SUP><FONT COLOR=""" & str_font_prelim & _
-            """>" & selectedBackColor & """ BACK=""" & _
-            str_font & """ SIZE=""3""><" & selectedForeColor & ">"
-        str_font_attr = "</" & str_font_attr_prelim & "></FONT></SUP>"
+        msgText = "<SUP><FONT COLOR=""" & selectedForeColor & _
+            """ BACK=""" & selectedBackColor & """" & _
+            str_font & " SIZE=""3"">" & str_font_prelim
+        str_font_attr = str_font_attr_prelim & "</FONT></SUP>"
 
         Me.Session.SendAuthentication(msgText & Me.SendTextBox.Text & str_font_attr)
     End Sub

@@ -102,11 +102,15 @@ Public NotInheritable Class PacketHandler
                                                             Exit Sub
                                                         End If
                                                     End While
+                                                Case Else
+                                                    fwl.dj(chl3)
                                             End Select
                                         Case Else
                                             fwl.dj(chl3)
                                     End Select
                                 End While
+                            Else
+                                fwl.dj(size)
                             End If
                         Loop
                 End Select

@@ -62,13 +62,14 @@ Public NotInheritable Class SettingsForm
     End Sub
 
     Private Sub BrowseIconButton_Click(sender As Object, e As EventArgs) Handles BrowseIconButton.Click
-        Me.IconFileDialog.ShowDialog()
+        If Me.IconFileDialog.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
         If Not IconFileDialog.FileName = String.Empty Then
             Dim l As System.Drawing.Bitmap = CType(System.Drawing.Image.FromFile(Me.IconFileDialog.FileName), System.Drawing.Bitmap)
             ' Oversized images only raise a warning.
             If l.Width > 14 Or l.Height > 14 Then
                 MsgBox(ResourceStrings.GetString(-1846913892))
             End If
+            l.Dispose()
         End If
     End Sub
 

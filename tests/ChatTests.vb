@@ -61,6 +61,18 @@ Public Class ChatTests
                    Assert.Equal(FontStyle.Bold Or FontStyle.Italic, theirs.IncomingText.SelectionFont.Style)
                    Assert.Equal("FF0000", AppState._ReturnColorCode(theirs.IncomingText.SelectionColor))
                    Assert.Equal(String.Empty, mine.SendTextBox.Text)
+                   ' What goes to the room is well formed: colours in their attributes, each style tag closed.
+                   Ui.Field(Of System.Windows.Forms.Timer)(theirs.Session, "_timer").Stop()
+                   Ui.Call_(mine, "udlsb_Click", Nothing, EventArgs.Empty)
+                   mine.SendTextBox.Text = "again"
+                   Ui.Call_(mine, "c_SendICBM_Click", Nothing, EventArgs.Empty)
+                   Dim link As FlapStream = Ui.Field(Of FlapStream)(theirs.Session, "_link")
+                   Dim frames As New List(Of String)
+                   Assert.True(Ui.WaitFor(Function()
+                                              frames.AddRange(link.Read().Select(Function(f) f.Value))
+                                              Return frames.Any(Function(f) f.Contains("again"))
+                                          End Function))
+                   Assert.Contains("<SUP><FONT COLOR=""FF0000"" BACK=""000000"" SIZE=""3""><B><I><U>again</U></I></B></FONT></SUP>", frames.First(Function(f) f.Contains("again")))
 
                    mine.ParticipantList.SelectedItem = "bob"
                    Ui.Call_(mine, "sendicbm", Nothing, EventArgs.Empty)

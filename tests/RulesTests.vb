@@ -76,7 +76,7 @@ Public Class RulesTests
     Public Sub ParseMsgAppliesStyleFaceAndColourOrAppendsPlainText()
         Ui.Run(Sub()
                    Dim box As New RichTextBox()
-                   AppState._ParseMsg("<SUP><FONT COLOR=""BU"">000000"" BACK=""FACE=""Courier New"" SIZE=""3""><00FF00>hi</></FONT></SUP>", box)
+                   AppState._ParseMsg("<SUP><FONT COLOR=""00FF00"" BACK=""000000"" FACE=""Courier New"" SIZE=""3""><B><U>hi</U></B></FONT></SUP>", box)
                    AppState._ParseMsg("plain", box)
                    Assert.Equal("hi" & vbLf & "plain" & vbLf, box.Text.Replace(vbCrLf, vbLf))
                    box.Select(0, 2)

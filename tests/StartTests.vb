@@ -73,6 +73,9 @@ Public Class StartTests
                        Call New Bitmap(size.Width, size.Height).Save(Ui.FileAnswer, Imaging.ImageFormat.Png)
                        Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
                    Next
+                   ' Cancel loads nothing, not even the file picked before.
+                   Ui.FileAnswer = Nothing
+                   Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
                    Assert.EndsWith(vbTab & ResourceStrings.GetString(-1846913892), Ui.NextDialog())
                    Assert.Empty(Ui.Dialogs)
                    s.Close()

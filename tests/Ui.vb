@@ -16,7 +16,7 @@ Public Module Ui
     Public ReadOnly Dialogs As New List(Of String)
     ''' <summary>What input boxes are answered with, in turn; an input box with none is cancelled.</summary>
     Public ReadOnly InputAnswers As New Queue(Of String)
-    ''' <summary>The file that file dialogs pick.</summary>
+    ''' <summary>The file that file dialogs pick; with none they are cancelled.</summary>
     Public FileAnswer As String
     Private WithEvents _dialogTimer As System.Windows.Forms.Timer
 
@@ -66,8 +66,9 @@ Public Module Ui
                 Dialogs.Add(f.Text & vbTab & Field(Of String)(f, "msgbox_text"))
                 f.Close()
             ElseIf f.GetType().Name = "DialogForm" Then
-                Field(Of FileDialog)(f, "owner").FileName = FileAnswer
-                f.Close()
+                If FileAnswer Is Nothing Then f.Close() : Continue For
+                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Field(Of FileDialog)(f, "owner")), ComboBox).Text = FileAnswer
+                f.AcceptButton.PerformClick()
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso f.Controls.OfType(Of TextBox)().Any() Then
                 If InputAnswers.Count > 0 Then f.Controls.OfType(Of TextBox)().First().Text = InputAnswers.Dequeue()
                 f.Controls.OfType(Of Button)().First(Function(b) b.Text = If(f.Controls.OfType(Of TextBox)().First().Text = String.Empty, "Cancel", "OK")).PerformClick()
