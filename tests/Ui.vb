@@ -67,7 +67,7 @@ Public Module Ui
                 f.Close()
             ElseIf f.GetType().Name = "DialogForm" Then
                 If FileAnswer Is Nothing Then f.Close() : Continue For
-                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Field(Of FileDialog)(f, "owner")), ComboBox).Text = FileAnswer
+                Field(Of ComboBox)(Field(Of FileDialog)(f, "owner"), "fileNameComboBox").Text = FileAnswer
                 f.AcceptButton.PerformClick()
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso f.Controls.OfType(Of TextBox)().Any() Then
                 If InputAnswers.Count > 0 Then f.Controls.OfType(Of TextBox)().First().Text = InputAnswers.Dequeue()
@@ -103,7 +103,13 @@ Public Module Ui
     Public Function Field(Of T)(ByVal target As Object, ByVal name As String) As T
         Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
         Dim p As PropertyInfo = target.GetType().GetProperty(name, flags)
-        Return CType(If(p IsNot Nothing, p.GetValue(target), target.GetType().GetField(name, flags).GetValue(target)), T)
+        If p IsNot Nothing Then Return CType(p.GetValue(target), T)
+        ' A private field of a base class is found only on that class.
+        Dim owner As Type = target.GetType()
+        Do While owner.GetField(name, flags) Is Nothing
+            owner = owner.BaseType
+        Loop
+        Return CType(owner.GetField(name, flags).GetValue(target), T)
     End Function
 
     ''' <summary>Signs on through the login window, as its sign-on button does.</summary>
