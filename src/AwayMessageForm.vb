@@ -5,7 +5,7 @@ Public NotInheritable Class AwayMessageForm
     End Sub
 
     Private Sub c_i_returned_Click(sender As Object, e As EventArgs) Handles c_i_returned.Click
-        AppState.Connection.Status.SetPresence(AppState.ActionKind.Available, PasswordEncoder.dc(ResourceStrings.GetString(-1846903888)))
+        AppState.Connection.Status.SetPresence(AppState.ActionKind.Available, PasswordEncoder.FromHex(ResourceStrings.GetString(-1846903888)))
         Me.Close()
     End Sub
 

@@ -164,7 +164,7 @@ Public NotInheritable Class BuddyListForm
         ' A null or empty uid sends nothing.
         If Not AppState.ContactData.IsNullOrEmpty(uid) Then
             Dim asxbytes As New PacketWriter(AppState.SnacFamily.Location, 5)
-            asxbytes.AddByte(1)
+            asxbytes.AddWord(1)
             ' The name goes out after a one-byte length, so it must be at most 255 characters.
             asxbytes.AddByte(CType(uid.Length, Byte))
             asxbytes.AddString(uid)

@@ -14,7 +14,7 @@ Public Class FlapStream
     Public Property Closed As Boolean
 
     Public Sub Send(ByVal channel As Byte, ByVal data As String)
-        Dim frame As String = "*" & ChrW(channel) & PasswordEncoder.cw(_sequence) & PasswordEncoder.cw(data.Length) & data
+        Dim frame As String = "*" & ChrW(channel) & PasswordEncoder.Word(_sequence) & PasswordEncoder.Word(data.Length) & data
         _sequence = (_sequence + 1) And &HFFFF
         Dim bytes As Byte() = frame.Select(Function(c) CByte(AscW(c) And &HFF)).ToArray()
         Try
@@ -51,27 +51,27 @@ Public Class FlapStream
     End Sub
 
     Public Shared Function Tlv(ByVal type As Integer, ByVal data As String) As String
-        Return PasswordEncoder.cw(type) & PasswordEncoder.cw(data.Length) & data
+        Return PasswordEncoder.Word(type) & PasswordEncoder.Word(data.Length) & data
     End Function
 
     ''' <summary>Reads TLVs until the end of the data.</summary>
     Public Shared Function ReadTlvs(ByVal r As PacketReader) As Dictionary(Of Integer, String)
         Dim tlvs As New Dictionary(Of Integer, String)
-        Do Until r.abp()
-            Dim type As Integer = r.abq(False)
-            tlvs(type) = r.dh(r.abq(False), False)
+        Do Until r.AtEnd()
+            Dim type As Integer = r.ReadWord(False)
+            tlvs(type) = r.ReadString(r.ReadWord(False), False)
         Loop
         Return tlvs
     End Function
 
     ''' <summary>Reads a user info block (name, warning, TLVs) and gives the name.</summary>
     Public Shared Function ReadUserInfo(ByVal r As PacketReader) As String
-        Dim name As String = r.dh(r.dh(False), False)
-        r.abq(False)
-        Dim count As Integer = r.abq(False)
+        Dim name As String = r.ReadString(r.ReadByte(False), False)
+        r.ReadWord(False)
+        Dim count As Integer = r.ReadWord(False)
         For i As Integer = 1 To count
-            r.abq(False)
-            r.dj(r.abq(False))
+            r.ReadWord(False)
+            r.Skip(r.ReadWord(False))
         Next
         Return name
     End Function
@@ -101,7 +101,7 @@ Public Class Connection
         gq = New ChatRooms(Me)
     End Sub
 
-    ''' <summary>Signs on with a screen name and the password as PasswordEncoder.cy encoded it.</summary>
+    ''' <summary>Signs on with a screen name and the password as PasswordEncoder.Roast encoded it.</summary>
     Public Sub em(ByVal screenName As String, ByVal password As String)
         Disconnect()
         _screenName = screenName
@@ -128,7 +128,7 @@ Public Class Connection
 
     ''' <summary>Sends data on a FLAP channel; on channel 2 the SNAC gets the request id.</summary>
     Public Sub SendPacket(ByVal requestId As Double, ByVal channel As Byte, ByVal data As String)
-        If channel = 2 AndAlso data.Length >= 10 Then data = data.Substring(0, 6) & PasswordEncoder.cw(requestId) & data.Substring(10)
+        If channel = 2 AndAlso data.Length >= 10 Then data = data.Substring(0, 6) & PasswordEncoder.Dword(requestId) & data.Substring(10)
         If _link IsNot Nothing Then _link.Send(channel, data)
     End Sub
 
@@ -163,13 +163,13 @@ Public Class Connection
 
     Private Sub Handle(ByVal channel As Integer, ByVal data As String)
         Dim r As New PacketReader
-        r.dj(data)
+        r.Load(data)
         Select Case channel
             Case 1
                 If _cookie Is Nothing Then
-                    _link.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(1, _screenName) & FlapStream.Tlv(2, _password))
+                    _link.Send(1, PasswordEncoder.Dword(1.0) & FlapStream.Tlv(1, _screenName) & FlapStream.Tlv(2, _password))
                 Else
-                    _link.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(6, _cookie))
+                    _link.Send(1, PasswordEncoder.Dword(1.0) & FlapStream.Tlv(6, _cookie))
                 End If
             Case 4
                 Dim tlvs As Dictionary(Of Integer, String) = FlapStream.ReadTlvs(r)
@@ -185,10 +185,10 @@ Public Class Connection
                     Fail("Connection lost", "The server signed you off.")
                 End If
             Case 2
-                Dim family As Integer = r.abq(False)
-                Dim subtype As Integer = r.abq(False)
-                r.abq(False)
-                Dim requestId As Double = r.abr(False)
+                Dim family As Integer = r.ReadWord(False)
+                Dim subtype As Integer = r.ReadWord(False)
+                r.ReadWord(False)
+                Dim requestId As Double = r.ReadDword(False)
                 HandleSnac(family, subtype, requestId, data.Substring(10), r)
         End Select
     End Sub
@@ -218,12 +218,12 @@ Public Class Connection
                 If tlvs.ContainsKey(4) AndAlso tlvs(4) <> String.Empty Then text &= vbCrLf & vbCrLf & "Away: " & tlvs(4)
                 MsgBox(text, MsgBoxStyle.Information, name)
             Case &H201
-                MsgBox(If(r.abq(False) = 4, "That user is not signed on.", "The user info request failed."), MsgBoxStyle.Exclamation)
+                MsgBox(If(r.ReadWord(False) = 4, "That user is not signed on.", "The user info request failed."), MsgBoxStyle.Exclamation)
             Case &HD09
                 Dim room As Dictionary(Of Integer, String) = FlapStream.ReadTlvs(r)
                 Dim w As New PacketWriter(SnacFamily.Generic, 4)
-                w.AddByte(CInt(SnacFamily.Chat))
-                w.gj(1, room(4))
+                w.AddWord(SnacFamily.Chat)
+                w.AddTlv(1, room(4))
                 Send(w)
             Case &H105
                 Dim tlvs As Dictionary(Of Integer, String) = FlapStream.ReadTlvs(r)
@@ -243,14 +243,14 @@ Public Class Connection
     ''' <summary>A chat invitation: an ICBM on channel 2 with the chat capability, message and room.</summary>
     Private Sub SendInvitation(ByVal screenName As String, ByVal message As String, ByVal room As String)
         Dim w As New PacketWriter(SnacFamily.Message, 6)
-        w.AddByte(CDbl(AppState._GetRandomIntBetween(1, 100000)))
-        w.AddByte(0.0)
-        w.AddByte(2)
+        w.AddDword(AppState._GetRandomIntBetween(1, 100000))
+        w.AddDword(0.0)
+        w.AddWord(2)
         w.AddByte(CByte(screenName.Length))
         w.AddString(screenName)
-        w.gj(5, PasswordEncoder.cw(0) & PasswordEncoder.cw(0.0) & PasswordEncoder.cw(0.0) & PasswordEncoder.dc("748F2420628711D18222444553540000") & _
-            FlapStream.Tlv(&HA, PasswordEncoder.cw(1)) & FlapStream.Tlv(&HC, message) & _
-            FlapStream.Tlv(&H2711, PasswordEncoder.cw(4) & ChrW(room.Length) & room & PasswordEncoder.cw(0)))
+        w.AddTlv(5, PasswordEncoder.Word(0) & PasswordEncoder.Dword(0.0) & PasswordEncoder.Dword(0.0) & PasswordEncoder.FromHex("748F2420628711D18222444553540000") & _
+            FlapStream.Tlv(&HA, PasswordEncoder.Word(1)) & FlapStream.Tlv(&HC, message) & _
+            FlapStream.Tlv(&H2711, PasswordEncoder.Word(4) & ChrW(room.Length) & room & PasswordEncoder.Word(0)))
         Send(w)
     End Sub
 
@@ -264,7 +264,7 @@ Public Class Connection
 
         Public Sub SetPresence(ByVal kind As ActionKind, ByVal text As String)
             Dim w As New PacketWriter(SnacFamily.Location, 4)
-            w.gj(4, If(kind = ActionKind.SetAway, text, String.Empty))
+            w.AddTlv(4, If(kind = ActionKind.SetAway, text, String.Empty))
             _owner.Send(w)
         End Sub
     End Class
@@ -299,12 +299,12 @@ Public Class Connection
 
         Private Sub Change(ByVal subtype As Integer, ByVal name As String, ByVal groupId As Integer, ByVal itemId As Integer, ByVal kind As ServerDirectory.ContactKind)
             Dim w As New PacketWriter(SnacFamily.Feedbag, subtype)
-            w.AddByte(name.Length)
+            w.AddWord(name.Length)
             w.AddString(name)
-            w.AddByte(groupId)
-            w.AddByte(itemId)
-            w.AddByte(CInt(kind))
-            w.AddByte(0)
+            w.AddWord(groupId)
+            w.AddWord(itemId)
+            w.AddWord(kind)
+            w.AddWord(0)
             _owner.Send(New PacketWriter(SnacFamily.Feedbag, &H11))
             _owner.Send(w)
             _owner.Send(New PacketWriter(SnacFamily.Feedbag, &H12))
@@ -327,14 +327,14 @@ Public Class Connection
 
         Public Sub jy(ByVal room As String, ByVal charset As String)
             Dim w As New PacketWriter(SnacFamily.ChatNavigation, 8)
-            w.AddByte(4)
-            w.AddByte(CByte(6))
+            w.AddWord(4)
+            w.AddByte(6)
             w.AddString("create")
-            w.AddByte(&HFFFF)
-            w.AddByte(CByte(1))
-            w.AddByte(2)
-            w.gj(&HD3, room)
-            w.gj(&HD6, charset)
+            w.AddWord(&HFFFF)
+            w.AddByte(1)
+            w.AddWord(2)
+            w.AddTlv(&HD3, room)
+            w.AddTlv(&HD6, charset)
             _owner._rooms.Enqueue(room)
             _owner.Send(w)
         End Sub
@@ -361,12 +361,12 @@ Public Class ChatSession
     ''' <summary>Sends a message to the room, asking for it to come back to this sender too.</summary>
     Public Sub SendAuthentication(ByVal text As String)
         Dim w As New PacketWriter(SnacFamily.Chat, 5)
-        w.AddByte(CDbl(AppState._GetRandomIntBetween(1, 100000)))
-        w.AddByte(0.0)
-        w.AddByte(3)
-        w.gj(1, String.Empty)
-        w.gj(6, String.Empty)
-        w.gj(5, FlapStream.Tlv(1, text))
+        w.AddDword(AppState._GetRandomIntBetween(1, 100000))
+        w.AddDword(0.0)
+        w.AddWord(3)
+        w.AddTlv(1, String.Empty)
+        w.AddTlv(6, String.Empty)
+        w.AddTlv(5, FlapStream.Tlv(1, text))
         _link.Send(2, w.MakeBuffer(False))
     End Sub
 
@@ -379,23 +379,23 @@ Public Class ChatSession
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
         For Each frame As KeyValuePair(Of Integer, String) In _link.Read()
             Dim r As New PacketReader
-            r.dj(frame.Value)
-            If frame.Key = 1 Then _link.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(6, _cookie))
-            If frame.Key <> 2 OrElse r.abq(False) <> SnacFamily.Chat Then Continue For
-            Dim subtype As Integer = r.abq(False)
-            r.dj(6)
+            r.Load(frame.Value)
+            If frame.Key = 1 Then _link.Send(1, PasswordEncoder.Dword(1.0) & FlapStream.Tlv(6, _cookie))
+            If frame.Key <> 2 OrElse r.ReadWord(False) <> SnacFamily.Chat Then Continue For
+            Dim subtype As Integer = r.ReadWord(False)
+            r.Skip(6)
             Select Case subtype
                 Case 3, 4
-                    Do Until r.abp()
+                    Do Until r.AtEnd()
                         _window.UpdateParticipant(FlapStream.ReadUserInfo(r), subtype = 3)
                     Loop
                 Case 6
-                    r.dj(10)
+                    r.Skip(10)
                     Dim tlvs As Dictionary(Of Integer, String) = FlapStream.ReadTlvs(r)
                     Dim from As New PacketReader
-                    from.dj(tlvs(3))
+                    from.Load(tlvs(3))
                     Dim message As New PacketReader
-                    message.dj(tlvs(5))
+                    message.Load(tlvs(5))
                     _window.AppendIncoming(FlapStream.ReadUserInfo(from), FlapStream.ReadTlvs(message)(1))
             End Select
         Next

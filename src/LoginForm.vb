@@ -29,7 +29,7 @@ Public NotInheritable Class LoginForm
         If t_passw.Text = AppState.SystemMessages.GetMessage(6) Then
             hp = AppState.UserPreferences.hl
         Else
-            hp = PasswordEncoder.cy(t_passw.Text)
+            hp = PasswordEncoder.Roast(t_passw.Text)
             AppState.UserPreferences.hl = hp
         End If
         If AppState.UserPreferences.hk <> b_screennames.Text Then

@@ -1,116 +1,115 @@
 Public NotInheritable Class PacketHandler
 
     Public Sub HandlePacket(ByVal kind As AppState.PacketType, ByVal id As Double, ByVal data As String)
-        Dim fwl As New PacketReader
+        Dim reader As New PacketReader
         Select Case kind
             Case AppState.PacketType.Notification
-                fwl.dj(data)
-                fwl.abr(False)
-                Dim sx As Integer = CInt(fwl.abr(False))
-                Dim uy As Integer = fwl.abq(False)
-                Dim userName As String = fwl.dh(fwl.dh(False), False)
-                AppState.MessagingWindow.CloseConversation(sx)
+                reader.Load(data)
+                reader.ReadDword(False)
+                Dim chatId As Integer = CInt(reader.ReadDword(False))
+                Dim channel As Integer = reader.ReadWord(False)
+                Dim userName As String = reader.ReadString(reader.ReadByte(False), False)
+                AppState.MessagingWindow.CloseConversation(chatId)
             Case AppState.PacketType.InstantMessage
-                fwl.dj(data)
-                fwl.abr(False)
-                fwl.abr(False)
-                Dim sx As Integer = fwl.abq(False)
-                Dim userName As String = fwl.dh(fwl.dh(False), False)
-                Dim uy As Integer = fwl.abq(False)
-                AppState.MessagingWindow.UpdateConversationValue(userName, uy)
+                reader.Load(data)
+                reader.ReadDword(False)
+                reader.ReadDword(False)
+                Dim channel As Integer = reader.ReadWord(False)
+                Dim userName As String = reader.ReadString(reader.ReadByte(False), False)
+                Dim state As Integer = reader.ReadWord(False)
+                AppState.MessagingWindow.UpdateConversationValue(userName, state)
             Case AppState.PacketType.SuggestClip
-                fwl.dj(data)
-                fwl.abr(False)
-                fwl.abr(False)
-                Dim sx As Integer = fwl.abq(False)
-                Dim userName As String = fwl.dh(fwl.dh(False), False)
-                Dim ftp1 As String
-                Dim ftp3 As Integer
-                Dim ftp7 As Integer = fwl.abq(False)
-                ftp3 = fwl.abq(False)
-                Dim ftp9 As Integer = 0
+                reader.Load(data)
+                reader.ReadDword(False)
+                reader.ReadDword(False)
+                Dim channel As Integer = reader.ReadWord(False)
+                Dim userName As String = reader.ReadString(reader.ReadByte(False), False)
+                Dim text As String
+                Dim tlvCount As Integer
+                Dim warning As Integer = reader.ReadWord(False)
+                tlvCount = reader.ReadWord(False)
+                Dim tlvIndex As Integer = 0
                 Dim tag, size As Integer
                 Dim length As Integer
-                Do Until ftp9 > ftp3 - 1
-                    tag = fwl.abq(False)
-                    size = fwl.abq(False)
-                    fwl.dj(size)
-                    ftp9 = ftp9 + 1
+                Do Until tlvIndex > tlvCount - 1
+                    tag = reader.ReadWord(False)
+                    size = reader.ReadWord(False)
+                    reader.Skip(size)
+                    tlvIndex = tlvIndex + 1
                 Loop
-                Select Case sx
+                Select Case channel
                     Case 1
-                        Do Until fwl.abp()
-                            tag = fwl.abq(False)
-                            size = fwl.abq(False)
+                        Do Until reader.AtEnd()
+                            tag = reader.ReadWord(False)
+                            size = reader.ReadWord(False)
                             If tag = 2 Then
-                                fwl.dh(False)
-                                fwl.dh(False)
-                                length = fwl.abq(False)
-                                fwl.dj(length)
-                                fwl.dh(False)
-                                fwl.dh(False)
-                                length = fwl.abq(False)
-                                ftp1 = Mid(fwl.dh(length, False), 5)
+                                reader.ReadByte(False)
+                                reader.ReadByte(False)
+                                length = reader.ReadWord(False)
+                                reader.Skip(length)
+                                reader.ReadByte(False)
+                                reader.ReadByte(False)
+                                length = reader.ReadWord(False)
+                                text = Mid(reader.ReadString(length, False), 5)
                                 If Not AppState.MessagingWindow._openChats.Contains(userName) Then
                                     If AppState.ContactData.dp(userName) Then
                                         AppState.MessagingWindow.OpenConversation(userName)
-                                        AppState.MessagingWindow.UpdateConversationText(userName, ftp1)
+                                        AppState.MessagingWindow.UpdateConversationText(userName, text)
                                     Else
-                                        Dim f As New ChatWindow(userName, ftp1)
+                                        Dim f As New ChatWindow(userName, text)
                                         f.Show()
                                     End If
                                     My.Computer.Audio.Play(System.Windows.Forms.Application.StartupPath & ResourceStrings.GetString(-1846904320))
                                 Else
-                                    AppState.MessagingWindow.UpdateConversationText(userName, ftp1)
+                                    AppState.MessagingWindow.UpdateConversationText(userName, text)
                                 End If
                             Else
-                                fwl.dj(size)
+                                reader.Skip(size)
                             End If
                         Loop
                     Case 2
-                        AppState.acj(PasswordEncoder.dd(data))
-                        Do Until fwl.abp()
-                            tag = fwl.abq(False)
-                            size = fwl.abq(False)
+                        AppState.acj(PasswordEncoder.ToHex(data))
+                        Do Until reader.AtEnd()
+                            tag = reader.ReadWord(False)
+                            size = reader.ReadWord(False)
                             If tag = 5 Then
-                                Dim watt As Byte = fwl.abq(False)
-                                fwl.abr(False)
-                                fwl.abr(False)
-                                Dim chl As String = fwl.dh(16, False)
-                                Dim positn As Integer = fwl.abo() + size
-                                Dim ftp5 As String
-                                While Not fwl.abo() >= positn
-                                    Dim chl2 As Integer = fwl.abq(False)
-                                    Dim chl3 As Integer = fwl.abq(False)
-                                    Select Case chl2
+                                Dim messageType As Byte = reader.ReadWord(False)
+                                reader.ReadDword(False)
+                                reader.ReadDword(False)
+                                Dim capability As String = reader.ReadString(16, False)
+                                Dim recordEnd As Integer = reader.Position() + size
+                                Dim message As String
+                                While Not reader.Position() >= recordEnd
+                                    Dim itemType As Integer = reader.ReadWord(False)
+                                    Dim itemLength As Integer = reader.ReadWord(False)
+                                    Select Case itemType
                                         Case 12
-                                            ftp5 = fwl.dh(chl3, False)
+                                            message = reader.ReadString(itemLength, False)
                                         Case 10001
-                                            Select Case chl
-                                                Case PasswordEncoder.dc(ResourceStrings.GetString(-1846903961))
-                                                    Dim posi2 As Integer = fwl.abo() + chl3
-                                                    Dim chl4 As Integer
-                                                    Dim cxt As String
-                                                    While Not fwl.abo() >= posi2
-                                                        chl4 = fwl.abq(False)
-                                                        If chl4 = 4 Then
-                                                            Dim st As Integer = fwl.dh(False)
-                                                            cxt = fwl.dh(st, False)
-                                                            Dim uw As MessageWindow = New MessageWindow()
-                                                            uw.ob(userName, ftp5, ftp7, cxt)
-                                                            uw.Show()
+                                            Select Case capability
+                                                Case PasswordEncoder.FromHex(ResourceStrings.GetString(-1846903961))
+                                                    Dim itemEnd As Integer = reader.Position() + itemLength
+                                                    Dim exchange As Integer
+                                                    Dim room As String
+                                                    While Not reader.Position() >= itemEnd
+                                                        exchange = reader.ReadWord(False)
+                                                        If exchange = 4 Then
+                                                            room = reader.ReadString(reader.ReadByte(False), False)
+                                                            Dim invitation As MessageWindow = New MessageWindow()
+                                                            invitation.ob(userName, message, warning, room)
+                                                            invitation.Show()
                                                             Exit Sub
                                                         End If
                                                     End While
                                                 Case Else
-                                                    fwl.dj(chl3)
+                                                    reader.Skip(itemLength)
                                             End Select
                                         Case Else
-                                            fwl.dj(chl3)
+                                            reader.Skip(itemLength)
                                     End Select
                                 End While
                             Else
-                                fwl.dj(size)
+                                reader.Skip(size)
                             End If
                         Loop
                 End Select
@@ -118,26 +117,26 @@ Public NotInheritable Class PacketHandler
     End Sub
 
     Public Sub SendPacket(ByVal target As String, ByVal msg As String, ByVal id As Integer)
-        Dim s2 As String
-        Dim mss As PacketWriter = New PacketWriter(AppState.SnacFamily.Message, 6)
-        mss.AddByte(0.0)
-        mss.AddByte(CDbl(id))
-        mss.AddByte(1)
-        mss.AddByte(CByte(target.Length))
-        mss.AddString(target)
-        s2 = mss.gj(2, ResourceStrings.GetString(-1846904215))
-        mss.gj(s2, ResourceStrings.GetString(-1846904223))
-        mss.gj(s2, PasswordEncoder.cw(3))
-        mss.gj(s2, ResourceStrings.GetString(-1846904223))
-        mss.gj(s2, ResourceStrings.GetString(-1846904223))
-        mss.gj(s2, ResourceStrings.GetString(-1846904199))
-        mss.gj(s2, ResourceStrings.GetString(-1846904223))
-        mss.gj(s2, ResourceStrings.GetString(-1846904223))
-        mss.gj(s2, PasswordEncoder.cw(msg.Length + 4))
-        mss.gj(s2, PasswordEncoder.cw(0.0))
-        mss.gj(s2, msg)
-        mss.gj(3, String.Empty)
-        AppState.Connection.SendPacket(0.0, CByte(2), mss.MakeBuffer(False))
+        Dim textTlv As String
+        Dim writer As PacketWriter = New PacketWriter(AppState.SnacFamily.Message, 6)
+        writer.AddDword(0.0)
+        writer.AddDword(id)
+        writer.AddWord(1)
+        writer.AddByte(CByte(target.Length))
+        writer.AddString(target)
+        textTlv = writer.AddTlv(2, ResourceStrings.GetString(-1846904215))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904223))
+        writer.AppendToTlv(textTlv, PasswordEncoder.Word(3))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904223))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904223))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904199))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904223))
+        writer.AppendToTlv(textTlv, ResourceStrings.GetString(-1846904223))
+        writer.AppendToTlv(textTlv, PasswordEncoder.Word(msg.Length + 4))
+        writer.AppendToTlv(textTlv, PasswordEncoder.Dword(0.0))
+        writer.AppendToTlv(textTlv, msg)
+        writer.AddTlv(3, String.Empty)
+        AppState.Connection.SendPacket(0.0, 2, writer.MakeBuffer(False))
     End Sub
 
 End Class

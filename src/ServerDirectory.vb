@@ -37,16 +37,16 @@ Public Class ServerDirectory
     Public Sub Parse(ByVal body As String)
         Entries.Clear()
         Dim r As New PacketReader
-        r.dj(body)
-        r.dh(False)
-        Dim count As Integer = r.abq(False)
+        r.Load(body)
+        r.ReadByte(False)
+        Dim count As Integer = r.ReadWord(False)
         For i As Integer = 1 To count
             Dim e As New ServerEntry
-            e.Address = r.dh(r.abq(False), False)
-            e.Sequence = r.abq(False)
-            e.Id = r.abq(False)
-            Dim type As Integer = r.abq(False)
-            r.dj(r.abq(False))
+            e.Address = r.ReadString(r.ReadWord(False), False)
+            e.Sequence = r.ReadWord(False)
+            e.Id = r.ReadWord(False)
+            Dim type As Integer = r.ReadWord(False)
+            r.Skip(r.ReadWord(False))
             e.Kind = CType(type, ContactKind)
             If (type = ContactKind.Buddy OrElse type = ContactKind.Group) AndAlso e.Sequence <> 0 Then Entries.Add(e)
         Next

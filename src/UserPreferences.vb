@@ -6,7 +6,7 @@ Public Class UserPreferences
     ''' <summary>Server host and port.</summary>
     Public hi As String = "localhost"
     Public hj As Integer = 5190
-    ''' <summary>Screen name, and the password as PasswordEncoder.cy encoded it.</summary>
+    ''' <summary>Screen name, and the password as PasswordEncoder.Roast encoded it.</summary>
     Public hk As String = String.Empty
     Public hl As String = String.Empty
     ''' <summary>Sign on when the login window activates.</summary>
@@ -27,7 +27,7 @@ Public Class UserPreferences
                 Case "host" : hi = value
                 Case "port" : hj = CInt(value)
                 Case "screenname" : hk = value
-                Case "password" : hl = PasswordEncoder.dc(value)
+                Case "password" : hl = PasswordEncoder.FromHex(value)
                 Case "autosignon" : hn = CBool(value)
                 Case "savepassword" : _savePassword = CBool(value)
                 Case "collapsed" : _groupCollapsed = CBool(value)
@@ -54,7 +54,7 @@ Public Class UserPreferences
         Directory.CreateDirectory(Path.GetDirectoryName(_file))
         System.IO.File.WriteAllLines(_file, New String() { _
             "host=" & hi, "port=" & hj, "screenname=" & hk, _
-            "password=" & If(_savePassword, PasswordEncoder.dd(hl), String.Empty), _
+            "password=" & If(_savePassword, PasswordEncoder.ToHex(hl), String.Empty), _
             "autosignon=" & hn, "savepassword=" & _savePassword, "collapsed=" & _groupCollapsed, _
             "left=" & _left, "top=" & _top})
     End Sub

@@ -5,12 +5,12 @@ Public Class AwayTests
 
     Private Shared Function AwayOf(ByVal asker As RawClient, ByVal name As String) As String
         Dim w As New PacketWriter(2, 5)
-        w.AddByte(1)
+        w.AddWord(1)
         w.AddByte(CByte(name.Length))
         w.AddString(name)
         asker.Send(w)
         Dim r As New PacketReader
-        r.dj(asker.WaitSnac(2, 6))
+        r.Load(asker.WaitSnac(2, 6))
         FlapStream.ReadUserInfo(r)
         Return FlapStream.ReadTlvs(r)(4)
     End Function

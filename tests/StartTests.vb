@@ -7,7 +7,7 @@ Public Class StartTests
     Public Sub LoginWindowShowsCaptionsSavedNameVersionAndSavedPasswordText()
         Ui.Run(Sub()
                    AppState.UserPreferences.hk = "bob"
-                   AppState.UserPreferences.hl = PasswordEncoder.cy("bob123")
+                   AppState.UserPreferences.hl = PasswordEncoder.Roast("bob123")
                    AppState.UserPreferences.hr(True)
                    AppState.UserPreferences = Reloaded()
                    Dim login As New LoginForm()

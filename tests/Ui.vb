@@ -156,13 +156,13 @@ Public Class RawClient
     Public Sub New(ByVal name As String, ByVal password As String)
         Dim auth As New FlapStream("127.0.0.1", Ui.Server.Port)
         NextFrame(auth)
-        auth.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(1, name) & FlapStream.Tlv(2, PasswordEncoder.cy(password)))
+        auth.Send(1, PasswordEncoder.Dword(1.0) & FlapStream.Tlv(1, name) & FlapStream.Tlv(2, PasswordEncoder.Roast(password)))
         Dim r As New PacketReader
-        r.dj(NextFrame(auth))
+        r.Load(NextFrame(auth))
         auth.Close()
         Link = New FlapStream("127.0.0.1", Ui.Server.Port)
         NextFrame(Link)
-        Link.Send(1, PasswordEncoder.cw(1.0) & FlapStream.Tlv(6, FlapStream.ReadTlvs(r)(6)))
+        Link.Send(1, PasswordEncoder.Dword(1.0) & FlapStream.Tlv(6, FlapStream.ReadTlvs(r)(6)))
         Send(New PacketWriter(1, 2))
         WaitSnac(1, 3)
     End Sub
@@ -182,7 +182,7 @@ Public Class RawClient
 
     ''' <summary>Waits for a SNAC of this family and subtype and gives its body; Nothing after the time.</summary>
     Public Function WaitSnac(ByVal family As Integer, ByVal subtype As Integer, Optional ByVal ms As Integer = 5000) As String
-        Dim head As String = PasswordEncoder.cw(family) & PasswordEncoder.cw(subtype)
+        Dim head As String = PasswordEncoder.Word(family) & PasswordEncoder.Word(subtype)
         Dim found As String = Nothing
         Ui.WaitFor(Function()
                        _snacs.AddRange(Link.Read().Where(Function(f) f.Key = 2).Select(Function(f) f.Value))
