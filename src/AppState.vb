@@ -28,20 +28,20 @@ Public Module AppState
     Public MessagingWindow As BuddyListForm
     Public SettingsWindow As SettingsForm
     Public AwayMessageWindow As AwayMessageForm
-    Public ij As SignOnWindow
+    Public ProgressWindow As SignOnWindow
     Public Connection As New Connection()
     Public ContactData As New ServerDirectory()
     Public UserPreferences As UserPreferences
     Public SystemMessages As SystemMessages
     Public AwayMessages As AwayMessages
-    Public ir As New SessionReset()
+    Public SessionReset As New SessionReset()
     ''' <summary>The screen name of this sign-on.</summary>
-    Public it As String = String.Empty
+    Public ScreenName As String = String.Empty
     ''' <summary>A chat invitation waiting for its room: flag, room, message, screen names.</summary>
-    Public iw As Boolean
-    Public ix As String
-    Public iy As String
-    Public iz As String
+    Public InvitePending As Boolean
+    Public InviteRoom As String
+    Public InviteMessage As String
+    Public InviteScreenNames As String
 
     Private ReadOnly _random As New Random()
 
@@ -63,12 +63,12 @@ Public Module AppState
         MessagingWindow = New BuddyListForm()
         SettingsWindow = New SettingsForm()
         AwayMessageWindow = New AwayMessageForm()
-        ij = New SignOnWindow()
+        ProgressWindow = New SignOnWindow()
         ConnectionWindow = New LoginForm()
     End Sub
 
     ''' <summary>Writes a packet's hex form to the trace log.</summary>
-    Public Sub acj(ByVal s As String)
+    Public Sub TracePacket(ByVal s As String)
         Trace.WriteLine(s)
     End Sub
 
@@ -113,7 +113,7 @@ End Module
 ''' Runs at each sign-on: forgets what the last sign-on left and fills the away menu.
 ''' </summary>
 Public Class SessionReset
-    Public Sub fj()
+    Public Sub Run()
         AppState.ContactData.Entries.Clear()
         AppState.MessagingWindow.ContactsTree.Nodes.Clear()
         AppState.MessagingWindow.FillAwayMenu()

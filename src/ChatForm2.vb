@@ -108,7 +108,7 @@ Public Class ChatForm2
             str_font & " SIZE=""3"">" & str_font_prelim
         str_font_attr = str_font_attr_prelim & "</FONT></SUP>"
 
-        Me.Session.SendAuthentication(msgText & Me.SendTextBox.Text & str_font_attr)
+        Me.Session.SendMessage(msgText & Me.SendTextBox.Text & str_font_attr)
     End Sub
 
     Public Sub AppendIncoming(ByVal sender As String, ByVal msg As String)

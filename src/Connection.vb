@@ -86,28 +86,28 @@ Public Class Connection
     Public ReadOnly Online As New List(Of String)
     Public ReadOnly Status As PresenceStatus
     Public ReadOnly ContactGroups As ContactGroupList
-    Public ReadOnly gq As ChatRooms
+    Public ReadOnly Rooms As ChatRooms
     Private _link As FlapStream
     Private _screenName As String
     Private _password As String
     Private _cookie As String
     Private WithEvents _timer As New Timer With {.Interval = 50}
     Private ReadOnly _handler As New PacketHandler
-    Private ReadOnly _rooms As New Queue(Of String)
+    Private ReadOnly _pendingRooms As New Queue(Of String)
 
     Public Sub New()
         Status = New PresenceStatus(Me)
         ContactGroups = New ContactGroupList(Me)
-        gq = New ChatRooms(Me)
+        Rooms = New ChatRooms(Me)
     End Sub
 
     ''' <summary>Signs on with a screen name and the password as PasswordEncoder.Roast encoded it.</summary>
-    Public Sub em(ByVal screenName As String, ByVal password As String)
+    Public Sub SignOn(ByVal screenName As String, ByVal password As String)
         Disconnect()
         _screenName = screenName
         _password = password
         _cookie = Nothing
-        Open(AppState.UserPreferences.hi, AppState.UserPreferences.hj)
+        Open(AppState.UserPreferences.Host, AppState.UserPreferences.Port)
     End Sub
 
     Private Sub Open(ByVal host As String, ByVal port As Integer)
@@ -138,7 +138,7 @@ Public Class Connection
 
     Private Sub Fail(ByVal title As String, ByVal message As String)
         Disconnect()
-        AppState.ij.Hide()
+        AppState.ProgressWindow.Hide()
         AppState.MessagingWindow.Hide()
         Dim info As New InfoForm()
         info._titleLabel.Text = title
@@ -201,7 +201,7 @@ Public Class Connection
                 AppState.ContactData.Parse(body)
                 Send(New PacketWriter(SnacFamily.Feedbag, 7))
                 Send(New PacketWriter(SnacFamily.Generic, 2))
-                AppState.ij.Hide()
+                AppState.ProgressWindow.Hide()
                 AppState.MessagingWindow.Show()
                 AppState.MessagingWindow.RefreshContacts()
             Case &H30B, &H30C
@@ -228,14 +228,14 @@ Public Class Connection
             Case &H105
                 Dim tlvs As Dictionary(Of Integer, String) = FlapStream.ReadTlvs(r)
                 Dim address As String() = tlvs(5).Split(":"c)
-                Dim room As String = _rooms.Dequeue()
+                Dim room As String = _pendingRooms.Dequeue()
                 Dim window As New ChatForm2()
                 window.Session = New ChatSession(address(0), CInt(address(1)), tlvs(6), window)
                 window.SetStatusTitle(room)
                 window.Show()
-                If AppState.iw Then
-                    AppState.iw = False
-                    SendInvitation(AppState.iz, AppState.iy, AppState.ix)
+                If AppState.InvitePending Then
+                    AppState.InvitePending = False
+                    SendInvitation(AppState.InviteScreenNames, AppState.InviteMessage, AppState.InviteRoom)
                 End If
         End Select
     End Sub
@@ -325,7 +325,7 @@ Public Class Connection
             _owner = owner
         End Sub
 
-        Public Sub jy(ByVal room As String, ByVal charset As String)
+        Public Sub JoinRoom(ByVal room As String, ByVal charset As String)
             Dim w As New PacketWriter(SnacFamily.ChatNavigation, 8)
             w.AddWord(4)
             w.AddByte(6)
@@ -335,7 +335,7 @@ Public Class Connection
             w.AddWord(2)
             w.AddTlv(&HD3, room)
             w.AddTlv(&HD6, charset)
-            _owner._rooms.Enqueue(room)
+            _owner._pendingRooms.Enqueue(room)
             _owner.Send(w)
         End Sub
     End Class
@@ -359,7 +359,7 @@ Public Class ChatSession
     End Sub
 
     ''' <summary>Sends a message to the room, asking for it to come back to this sender too.</summary>
-    Public Sub SendAuthentication(ByVal text As String)
+    Public Sub SendMessage(ByVal text As String)
         Dim w As New PacketWriter(SnacFamily.Chat, 5)
         w.AddDword(AppState._GetRandomIntBetween(1, 100000))
         w.AddDword(0.0)

@@ -1,11 +1,11 @@
 Public Class InviteForm
     Private Sub SendInviteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendInviteButton.Click
         ' Copied to AppState before Close so the values outlive this dialog.
-        AppState.iw = True
-        AppState.ix = Me.ChatRoomNameBox.Text
-        AppState.iy = Me.InviteMessageBox.Text
-        AppState.iz = Me.SnListBox.Text
-        AppState.Connection.gq.jy(Me.ChatRoomNameBox.Text, ResourceStrings.GetString(-1846906975))
+        AppState.InvitePending = True
+        AppState.InviteRoom = Me.ChatRoomNameBox.Text
+        AppState.InviteMessage = Me.InviteMessageBox.Text
+        AppState.InviteScreenNames = Me.SnListBox.Text
+        AppState.Connection.Rooms.JoinRoom(Me.ChatRoomNameBox.Text, ResourceStrings.GetString(-1846906975))
         Me.Close()
     End Sub
 

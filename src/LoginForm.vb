@@ -13,34 +13,34 @@ Public NotInheritable Class LoginForm
 
     'Loginevent işlemlerini başlatır
     Private Sub loginevent()
-        AppState.ij.nm.Text = b_screennames.Text
-        AppState.ij.Left = Left
-        AppState.ij.Top = Top
+        AppState.ProgressWindow.ScreenNameLabel.Text = b_screennames.Text
+        AppState.ProgressWindow.Left = Left
+        AppState.ProgressWindow.Top = Top
 
-        AppState.ij.Show()
+        AppState.ProgressWindow.Show()
         AppState.MessagingWindow.Text = (b_screennames.Text + " durumunu seçin")
-        AppState.it = b_screennames.Text
-        AppState.ir.fj()
+        AppState.ScreenName = b_screennames.Text
+        AppState.SessionReset.Run()
         ' Hidden, not closed: disposing this form ends the whole process.
         Me.Visible = False
-        Dim hp As String
-        ' When the box still holds the saved-password text GetMessage(6), the saved value hl is reused; any other
-        ' text is encoded with cy and replaces hl.
+        Dim encoded As String
+        ' When the box still holds the saved-password text GetMessage(6), the saved value Password is reused; any other
+        ' text is encoded with Roast and replaces Password.
         If t_passw.Text = AppState.SystemMessages.GetMessage(6) Then
-            hp = AppState.UserPreferences.hl
+            encoded = AppState.UserPreferences.Password
         Else
-            hp = PasswordEncoder.Roast(t_passw.Text)
-            AppState.UserPreferences.hl = hp
+            encoded = PasswordEncoder.Roast(t_passw.Text)
+            AppState.UserPreferences.Password = encoded
         End If
-        If AppState.UserPreferences.hk <> b_screennames.Text Then
-            AppState.UserPreferences.hk = b_screennames.Text
+        If AppState.UserPreferences.ScreenName <> b_screennames.Text Then
+            AppState.UserPreferences.ScreenName = b_screennames.Text
         End If
 
-        ' Runs after hl and hk are updated, so it sees both new values.
-        AppState.UserPreferences.ace()
+        ' Runs after Password and ScreenName are updated, so it sees both new values.
+        AppState.UserPreferences.Save()
 
-        ' em always receives the encoded value hp, never the typed text.
-        AppState.Connection.em(b_screennames.Text, hp)
+        ' SignOn always receives the encoded value, never the typed text.
+        AppState.Connection.SignOn(b_screennames.Text, encoded)
     End Sub
     Private Sub t_passw_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles t_passw.KeyUp
         If t_passw.Text.Length > 0 Then
@@ -70,8 +70,8 @@ Public NotInheritable Class LoginForm
         t_passw.Clear()
     End Sub
     Private Sub LoginForm_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
-        ' Activated fires on every activation, so with hn set, sign-in starts without a click.
-        If AppState.UserPreferences.hn Then
+        ' Activated fires on every activation, so with AutoSignOn set, sign-in starts without a click.
+        If AppState.UserPreferences.AutoSignOn Then
             loginevent()
         End If
 
@@ -91,30 +91,30 @@ Public NotInheritable Class LoginForm
         l_forgotpwurl.Text = AppState.SystemMessages.GetMessage(3)
         SavePasswordCheck.Text = AppState.SystemMessages.GetMessage(4)
         AutoLoginCheck.Text = AppState.SystemMessages.GetMessage(5)
-        If AppState.UserPreferences.hl <> [String].Empty Then
+        If AppState.UserPreferences.Password <> [String].Empty Then
             t_passw.Text = AppState.SystemMessages.GetMessage(6)
         End If
-        If AppState.UserPreferences.hk <> [String].Empty Then
-            b_screennames.Text = AppState.UserPreferences.hk
+        If AppState.UserPreferences.ScreenName <> [String].Empty Then
+            b_screennames.Text = AppState.UserPreferences.ScreenName
         End If
         SavePasswordCheck.Checked = AppState.UserPreferences.SavePassword
-        AutoLoginCheck.Checked = AppState.UserPreferences.hn
+        AutoLoginCheck.Checked = AppState.UserPreferences.AutoSignOn
         l_verx.Text = "Model Versiyon: " + Application.ProductVersion
 
         READ_XML = New Bootstrapper()
-        READ_XML.jg()
+        READ_XML.LoadTicker()
 
     End Sub
     Private Sub l_screenurl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles l_screenurl.Click
         Process.Start(ResourceStrings.GetString(-1846911233), CStr(1))
     End Sub
     Private Sub AutoLoginCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoLoginCheck.Click
-        AppState.UserPreferences.ht(AutoLoginCheck.Checked)
+        AppState.UserPreferences.SetAutoSignOn(AutoLoginCheck.Checked)
 
 
     End Sub
     Private Sub SavePasswordCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SavePasswordCheck.Click
-        AppState.UserPreferences.hr(SavePasswordCheck.Checked)
+        AppState.UserPreferences.SetSavePassword(SavePasswordCheck.Checked)
 
     End Sub
 End Class

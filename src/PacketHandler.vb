@@ -52,7 +52,7 @@ Public NotInheritable Class PacketHandler
                                 length = reader.ReadWord(False)
                                 text = Mid(reader.ReadString(length, False), 5)
                                 If Not AppState.MessagingWindow._openChats.Contains(userName) Then
-                                    If AppState.ContactData.dp(userName) Then
+                                    If AppState.ContactData.IsBuddy(userName) Then
                                         AppState.MessagingWindow.OpenConversation(userName)
                                         AppState.MessagingWindow.UpdateConversationText(userName, text)
                                     Else
@@ -68,7 +68,7 @@ Public NotInheritable Class PacketHandler
                             End If
                         Loop
                     Case 2
-                        AppState.acj(PasswordEncoder.ToHex(data))
+                        AppState.TracePacket(PasswordEncoder.ToHex(data))
                         Do Until reader.AtEnd()
                             tag = reader.ReadWord(False)
                             size = reader.ReadWord(False)
@@ -96,7 +96,7 @@ Public NotInheritable Class PacketHandler
                                                         If exchange = 4 Then
                                                             room = reader.ReadString(reader.ReadByte(False), False)
                                                             Dim invitation As MessageWindow = New MessageWindow()
-                                                            invitation.ob(userName, message, warning, room)
+                                                            invitation.SetInvitation(userName, message, warning, room)
                                                             invitation.Show()
                                                             Exit Sub
                                                         End If

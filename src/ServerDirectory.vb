@@ -21,7 +21,7 @@ Public Class ServerDirectory
     Public ReadOnly Entries As New List(Of ServerEntry)
 
     ''' <summary>True when the name is a buddy of the list.</summary>
-    Public Function dp(ByVal name As String) As Boolean
+    Public Function IsBuddy(ByVal name As String) As Boolean
         Return Entries.Exists(Function(e) e.Kind = ContactKind.Buddy AndAlso e.Address = name)
     End Function
 

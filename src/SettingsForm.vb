@@ -11,10 +11,10 @@ Public NotInheritable Class SettingsForm
     End Sub
 
     Private Sub frmSettingsNew_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        t_serverhost.Text = AppState.UserPreferences.hi
-        t_serverport.Text = CStr(AppState.UserPreferences.hj)
+        t_serverhost.Text = AppState.UserPreferences.Host
+        t_serverport.Text = CStr(AppState.UserPreferences.Port)
         SavePasswordCheckBox.Checked = AppState.UserPreferences.SavePassword
-        AutoSignOnCheckBox.Checked = AppState.UserPreferences.hn
+        AutoSignOnCheckBox.Checked = AppState.UserPreferences.AutoSignOn
 
         'Initialize panels
         PanelCollection = New Collection
@@ -29,17 +29,17 @@ Public NotInheritable Class SettingsForm
     End Sub
 
     Private Sub c_Savesettings_Click(sender As System.Object, e As System.EventArgs) Handles c_Savesettings.Click
-        AppState.UserPreferences.hi = t_serverhost.Text
+        AppState.UserPreferences.Host = t_serverhost.Text
         ' Val reads the leading number and gives 0 for non-numeric text, so "12ab" becomes 12. A
         ' value beyond Int32 range makes CInt throw.
-        AppState.UserPreferences.hj = CInt(Val(t_serverport.Text))
-        AppState.UserPreferences.hs()
+        AppState.UserPreferences.Port = CInt(Val(t_serverport.Text))
+        AppState.UserPreferences.Save()
     End Sub
 
     Private Sub c_saveok_Click(sender As System.Object, e As System.EventArgs) Handles c_saveok.Click
-        AppState.UserPreferences.hi = t_serverhost.Text
-        AppState.UserPreferences.hj = CInt(Val(t_serverport.Text))
-        AppState.UserPreferences.hs()
+        AppState.UserPreferences.Host = t_serverhost.Text
+        AppState.UserPreferences.Port = CInt(Val(t_serverport.Text))
+        AppState.UserPreferences.Save()
         Me.Close()
     End Sub
 
@@ -81,10 +81,10 @@ Public NotInheritable Class SettingsForm
     ''' Applied at once, so Cancel does not undo it. Checked has already toggled when Click fires.
     ''' </summary>
     Private Sub SavePasswordCheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SavePasswordCheckBox.Click
-        AppState.UserPreferences.hr(Me.SavePasswordCheckBox.Checked)
+        AppState.UserPreferences.SetSavePassword(Me.SavePasswordCheckBox.Checked)
     End Sub
 
     Private Sub AutoSignOnCheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoSignOnCheckBox.Click
-        AppState.UserPreferences.ht(Me.AutoSignOnCheckBox.Checked)
+        AppState.UserPreferences.SetAutoSignOn(Me.AutoSignOnCheckBox.Checked)
     End Sub
 End Class

@@ -69,7 +69,7 @@ End Class
 ''' buddy list's ticker.
 ''' </summary>
 Public Class Bootstrapper
-    Public Sub jg()
+    Public Sub LoadTicker()
         Dim doc As New Xml.XmlDocument()
         doc.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ticker.xml"))
         Dim titles As New List(Of String)

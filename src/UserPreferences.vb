@@ -4,13 +4,13 @@
 Public Class UserPreferences
     Private ReadOnly _file As String
     ''' <summary>Server host and port.</summary>
-    Public hi As String = "localhost"
-    Public hj As Integer = 5190
+    Public Host As String = "localhost"
+    Public Port As Integer = 5190
     ''' <summary>Screen name, and the password as PasswordEncoder.Roast encoded it.</summary>
-    Public hk As String = String.Empty
-    Public hl As String = String.Empty
+    Public ScreenName As String = String.Empty
+    Public Password As String = String.Empty
     ''' <summary>Sign on when the login window activates.</summary>
-    Public hn As Boolean
+    Public AutoSignOn As Boolean
     Private _savePassword As Boolean
     Private _groupCollapsed As Boolean
     Private _left As Integer = -1
@@ -24,11 +24,11 @@ Public Class UserPreferences
             If i < 0 Then Continue For
             Dim value As String = line.Substring(i + 1)
             Select Case line.Substring(0, i)
-                Case "host" : hi = value
-                Case "port" : hj = CInt(value)
-                Case "screenname" : hk = value
-                Case "password" : hl = PasswordEncoder.FromHex(value)
-                Case "autosignon" : hn = CBool(value)
+                Case "host" : Host = value
+                Case "port" : Port = CInt(value)
+                Case "screenname" : ScreenName = value
+                Case "password" : Password = PasswordEncoder.FromHex(value)
+                Case "autosignon" : AutoSignOn = CBool(value)
                 Case "savepassword" : _savePassword = CBool(value)
                 Case "collapsed" : _groupCollapsed = CBool(value)
                 Case "left" : _left = CInt(value)
@@ -50,38 +50,34 @@ Public Class UserPreferences
     End Property
 
     ''' <summary>Writes every setting; the password only while save-password is on.</summary>
-    Public Sub ace()
+    Public Sub Save()
         Directory.CreateDirectory(Path.GetDirectoryName(_file))
         System.IO.File.WriteAllLines(_file, New String() { _
-            "host=" & hi, "port=" & hj, "screenname=" & hk, _
-            "password=" & If(_savePassword, PasswordEncoder.ToHex(hl), String.Empty), _
-            "autosignon=" & hn, "savepassword=" & _savePassword, "collapsed=" & _groupCollapsed, _
+            "host=" & Host, "port=" & Port, "screenname=" & ScreenName, _
+            "password=" & If(_savePassword, PasswordEncoder.ToHex(Password), String.Empty), _
+            "autosignon=" & AutoSignOn, "savepassword=" & _savePassword, "collapsed=" & _groupCollapsed, _
             "left=" & _left, "top=" & _top})
     End Sub
 
-    Public Sub hs()
-        ace()
-    End Sub
-
-    Public Sub hr(ByVal savePassword As Boolean)
+    Public Sub SetSavePassword(ByVal savePassword As Boolean)
         _savePassword = savePassword
-        ace()
+        Save()
     End Sub
 
-    Public Sub ht(ByVal autoSignOn As Boolean)
-        hn = autoSignOn
-        ace()
+    Public Sub SetAutoSignOn(ByVal enabled As Boolean)
+        AutoSignOn = enabled
+        Save()
     End Sub
 
     Public Sub SetGroupCollapsed(ByVal collapsed As Boolean)
         _groupCollapsed = collapsed
-        ace()
+        Save()
     End Sub
 
     Public Sub SaveWindowPosition(ByVal left As Integer, ByVal top As Integer)
         _left = left
         _top = top
-        ace()
+        Save()
     End Sub
 
     ''' <summary>The saved position, or -1,-1 when none was saved.</summary>

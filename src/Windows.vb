@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class SignOnWindow
     Inherits Form
-    Public nm As New Label With {.Dock = DockStyle.Top, .TextAlign = ContentAlignment.MiddleCenter, .Height = 40}
+    Public ScreenNameLabel As New Label With {.Dock = DockStyle.Top, .TextAlign = ContentAlignment.MiddleCenter, .Height = 40}
 
     Public Sub New()
         Text = "Signing on"
@@ -11,7 +11,7 @@ Public Class SignOnWindow
         FormBorderStyle = FormBorderStyle.FixedSingle
         StartPosition = FormStartPosition.Manual
         Controls.Add(New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Dock = DockStyle.Bottom})
-        Controls.Add(nm)
+        Controls.Add(ScreenNameLabel)
     End Sub
 End Class
 
@@ -60,7 +60,7 @@ Public Class ConversationWindow
     ''' <summary>The server acked the pending send: it shows, and the box is ready for the next.</summary>
     Public Sub EndConversation()
         If _pending Is Nothing Then Return
-        ApplyUpdate(AppState.it, _pending)
+        ApplyUpdate(AppState.ScreenName, _pending)
         _pending = Nothing
         ComposeBox.Clear()
     End Sub
@@ -119,13 +119,13 @@ Public Class MessageWindow
         Controls.Add(buttons)
     End Sub
 
-    Public Sub ob(ByVal screenName As String, ByVal message As String, ByVal warning As Integer, ByVal room As String)
+    Public Sub SetInvitation(ByVal screenName As String, ByVal message As String, ByVal warning As Integer, ByVal room As String)
         _room = room
         InfoLabel.Text = screenName & " (warning " & warning & "%) invites you to the room " & room & ":" & vbCrLf & message
     End Sub
 
     Private Sub Accept(ByVal sender As Object, ByVal e As EventArgs) Handles AcceptButton_.Click
-        AppState.Connection.gq.jy(_room, ResourceStrings.GetString(-1846906975))
+        AppState.Connection.Rooms.JoinRoom(_room, ResourceStrings.GetString(-1846906975))
         Close()
     End Sub
 

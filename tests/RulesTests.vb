@@ -5,17 +5,17 @@ Public Class RulesTests
                    Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "p.txt")
                    Dim p As New UserPreferences(file)
                    Assert.Equal(New Point(-1, -1), p.GetWindowPosition())
-                   p.hi = "host.test"
-                   p.hj = 7
-                   p.hk = "name"
-                   p.hl = PasswordEncoder.Roast("pw")
-                   p.ht(True)
+                   p.Host = "host.test"
+                   p.Port = 7
+                   p.ScreenName = "name"
+                   p.Password = PasswordEncoder.Roast("pw")
+                   p.SetAutoSignOn(True)
                    p.SetGroupCollapsed(True)
                    p.SaveWindowPosition(5, 6)
                    Dim q As New UserPreferences(file)
-                   Assert.Equal({"host.test", "7", "name", "", "True", "True", "5,6"}, {q.hi, CStr(q.hj), q.hk, q.hl, CStr(q.hn), CStr(q.GroupCollapsed), q.GetWindowPosition().X & "," & q.GetWindowPosition().Y})
-                   p.hr(True)
-                   Assert.Equal(PasswordEncoder.Roast("pw"), New UserPreferences(file).hl)
+                   Assert.Equal({"host.test", "7", "name", "", "True", "True", "5,6"}, {q.Host, CStr(q.Port), q.ScreenName, q.Password, CStr(q.AutoSignOn), CStr(q.GroupCollapsed), q.GetWindowPosition().X & "," & q.GetWindowPosition().Y})
+                   p.SetSavePassword(True)
+                   Assert.Equal(PasswordEncoder.Roast("pw"), New UserPreferences(file).Password)
                End Sub)
     End Sub
 
@@ -67,8 +67,8 @@ Public Class RulesTests
                    Dim list As New ServerDirectory()
                    list.Parse(ChrW(0) & PasswordEncoder.Word(4) & item("", 0, 0, 1, FlapStream.Tlv(&HC8, "xx")) & item("Friends", 3, 0, 1, String.Empty) & item("bob", 3, 9, 0, FlapStream.Tlv(&H131, "Bob")) & item("eve", 0, 4, 3, String.Empty) & PasswordEncoder.Dword(0.0))
                    Assert.Equal({"Group Friends 3 0", "Buddy bob 3 9"}, list.Entries.Select(Function(e) e.Kind.ToString() & " " & e.Address & " " & e.Sequence & " " & e.Id).ToArray())
-                   Assert.True(list.dp("bob"))
-                   Assert.False(list.dp("Friends"))
+                   Assert.True(list.IsBuddy("bob"))
+                   Assert.False(list.IsBuddy("Friends"))
                End Sub)
     End Sub
 

@@ -6,9 +6,9 @@ Public Class StartTests
     <Fact>
     Public Sub LoginWindowShowsCaptionsSavedNameVersionAndSavedPasswordText()
         Ui.Run(Sub()
-                   AppState.UserPreferences.hk = "bob"
-                   AppState.UserPreferences.hl = PasswordEncoder.Roast("bob123")
-                   AppState.UserPreferences.hr(True)
+                   AppState.UserPreferences.ScreenName = "bob"
+                   AppState.UserPreferences.Password = PasswordEncoder.Roast("bob123")
+                   AppState.UserPreferences.SetSavePassword(True)
                    AppState.UserPreferences = Reloaded()
                    Dim login As New LoginForm()
                    login.Show()
@@ -18,14 +18,14 @@ Public Class StartTests
                    Assert.Equal(AppState.SystemMessages.GetMessage(6), Ui.Field(Of TextBox)(login, "t_passw").Text)
                    Assert.Contains(Application.ProductVersion, Ui.Field(Of Label)(login, "l_verx").Text)
                    login.Hide()
-                   AppState.UserPreferences.hr(False)
+                   AppState.UserPreferences.SetSavePassword(False)
                End Sub)
     End Sub
 
     <Fact>
     Public Sub SettingsSaveOkAndCancel()
         Ui.Run(Sub()
-                   Dim port As Integer = AppState.UserPreferences.hj
+                   Dim port As Integer = AppState.UserPreferences.Port
                    Dim s As New SettingsForm()
                    s.Show()
                    Dim host As TextBox = Ui.Field(Of TextBox)(s, "t_serverhost")
@@ -34,12 +34,12 @@ Public Class StartTests
                    host.Text = "example.test"
                    portBox.Text = "12ab"
                    Ui.Call_(s, "c_Savesettings_Click", Nothing, EventArgs.Empty)
-                   Assert.Equal("example.test", Reloaded().hi)
-                   Assert.Equal(12, Reloaded().hj)
+                   Assert.Equal("example.test", Reloaded().Host)
+                   Assert.Equal(12, Reloaded().Port)
                    host.Text = "other.test"
                    Ui.Call_(s, "c_cancelsettings_Click", Nothing, EventArgs.Empty)
                    Assert.True(s.IsDisposed)
-                   Assert.Equal("example.test", Reloaded().hi)
+                   Assert.Equal("example.test", Reloaded().Host)
                    s = New SettingsForm()
                    s.Show()
                    s.SavePasswordCheckBox.Checked = True
@@ -56,7 +56,7 @@ Public Class StartTests
                    Ui.Field(Of TextBox)(s, "t_serverport").Text = CStr(port)
                    Ui.Call_(s, "c_saveok_Click", Nothing, EventArgs.Empty)
                    Assert.True(s.IsDisposed)
-                   Assert.Equal(port, Reloaded().hj)
+                   Assert.Equal(port, Reloaded().Port)
                End Sub)
     End Sub
 

@@ -56,8 +56,8 @@ Public Module Ui
         Server.Start("127.0.0.1", 0)
         DataFolder = Path.Combine(Path.GetTempPath(), "apptests-" & Guid.NewGuid().ToString("N"))
         AppState.Load(DataFolder)
-        AppState.UserPreferences.hi = "127.0.0.1"
-        AppState.UserPreferences.hj = Server.Port
+        AppState.UserPreferences.Host = "127.0.0.1"
+        AppState.UserPreferences.Port = Server.Port
     End Sub
 
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs) Handles _dialogTimer.Tick
