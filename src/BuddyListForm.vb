@@ -1,7 +1,7 @@
 Public NotInheritable Class BuddyListForm
 
     Public _openChats As Collection
-    Public _chatForm As ContactsForm
+    Public _contactsForm As ContactsForm
     Private _tickerPlayer As SoundPlayer
 
     Sub New()
@@ -163,17 +163,17 @@ Public NotInheritable Class BuddyListForm
 
         ' A null or empty uid sends nothing.
         If Not AppState.ContactData.IsNullOrEmpty(uid) Then
-            Dim asxbytes As New PacketWriter(AppState.SnacFamily.Location, 5)
-            asxbytes.AddWord(1)
+            Dim request As New PacketWriter(AppState.SnacFamily.Location, 5)
+            request.AddWord(1)
             ' The name goes out after a one-byte length, so it must be at most 255 characters.
-            asxbytes.AddByte(CType(uid.Length, Byte))
-            asxbytes.AddString(uid)
-            AppState.Connection.SendPacket(0, 2, asxbytes.MakeBuffer(False))
+            request.AddByte(CType(uid.Length, Byte))
+            request.AddString(uid)
+            AppState.Connection.SendPacket(0, 2, request.MakeBuffer(False))
         End If
 
     End Sub
 
-    Private Sub PictureBoxEnter(ByVal sender As System.Object, ByVal e As MouseEventArgs) Handles AwayMsgButton.Click, AwayMsgButton.MouseUp
+    Private Sub AwayMsgButton_Click(ByVal sender As System.Object, ByVal e As MouseEventArgs) Handles AwayMsgButton.Click, AwayMsgButton.MouseUp
         ' MousePosition is in screen coordinates, which Show(Point) expects; the menu opens 12 px
         ' right of and below the cursor.
         Dim X As Integer = MousePosition.X + 12
@@ -185,9 +185,7 @@ Public NotInheritable Class BuddyListForm
     Private Sub menuGetInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetInfoItem.Click
 
         If ContactsTree.SelectedNode IsNot Nothing Then
-            Dim selitem As TreeNode
-            selitem = ContactsTree.SelectedNode
-            RequestBuddyInfo(selitem.Text)
+            RequestBuddyInfo(ContactsTree.SelectedNode.Text)
         End If
 
     End Sub
@@ -247,12 +245,12 @@ Public NotInheritable Class BuddyListForm
     Private Sub SetupButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetupButton.Click
         ' Only one ContactsForm is kept; the old one is closed before a new one opens at this
         ' form's top-left corner.
-        If _chatForm IsNot Nothing Then
-            _chatForm.Close()
+        If _contactsForm IsNot Nothing Then
+            _contactsForm.Close()
         End If
-        _chatForm = New ContactsForm
-        _chatForm.Show()
-        _chatForm.SetDesktopLocation(Location.X, Location.Y)
+        _contactsForm = New ContactsForm
+        _contactsForm.Show()
+        _contactsForm.SetDesktopLocation(Location.X, Location.Y)
     End Sub
 
     ''' <summary>
@@ -266,7 +264,7 @@ Public NotInheritable Class BuddyListForm
         ContactsTree.Nodes.Clear()
         For Each g As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Group)
             Dim group As TreeNode = ContactsTree.Nodes.Add(g.Address)
-            For Each b As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Buddy AndAlso e.Sequence = g.Sequence)
+            For Each b As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Buddy AndAlso e.GroupId = g.GroupId)
                 Dim buddy As New TreeNode(b.Address, 1, 1)
                 If AppState.Connection.Online.Contains(b.Address) Then group.Nodes.Add(buddy) Else offline.Nodes.Add(buddy)
             Next

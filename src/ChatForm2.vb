@@ -82,7 +82,7 @@ Public Class ChatForm2
         str_font_attr_prelim = String.Empty
         str_font = String.Empty
         ' The default family "Segoe UI" is sent with no FACE part, so it must match the default
-        ' set in Form1_Load.
+        ' set in ChatForm2_Load.
         If selectedFontFamily <> "Segoe UI" Then
             str_font = " FACE=""" & selectedFontFamily & """"
         End If
@@ -112,7 +112,6 @@ Public Class ChatForm2
     End Sub
 
     Public Sub AppendIncoming(ByVal sender As String, ByVal msg As String)
-        Dim outp As String
         My.Computer.Audio.Play(Application.StartupPath & "\sounds\in_chat.wav")
 
         ' Moving the caret to the end first makes the colour apply only to the text appended next.
@@ -126,8 +125,7 @@ Public Class ChatForm2
         ' Text containing "SUP" is treated as formatted and passed to _ParseMsg. Everything else
         ' is appended in black.
         If msg.Contains("SUP") = True Then
-            outp = msg
-            AppState._ParseMsg(outp, IncomingText)
+            AppState._ParseMsg(msg, IncomingText)
             ' Both paths clear the compose box and reset the send icon when a message arrives.
             Me.SendTextBox.Clear()
             isEnter = True
@@ -170,10 +168,7 @@ Public Class ChatForm2
         Me.Text = "Chat with: " & n
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this runs when the form is disposed, not from a menu.
-    ''' </summary>
-    Private Sub SignOFFToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+    Private Sub ChatForm2_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         Me.Session.Close()
     End Sub
 
@@ -187,14 +182,14 @@ Public Class ChatForm2
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub ChatForm2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         selectedBackColor = "000000"
         selectedForeColor = "FF0000"
         selectedFontFamily = "Segoe UI"
     End Sub
 
 
-    Private Sub b_lbl_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles BoldLabel.Click
+    Private Sub BoldLabel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BoldLabel.Click
 
         If selectedBold = False Then
             BoldLabel.BorderStyle = BorderStyle.FixedSingle
@@ -216,7 +211,7 @@ Public Class ChatForm2
         End If
     End Sub
 
-    Private Sub udlsb_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UnderlineLabel.Click
+    Private Sub UnderlineLabel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UnderlineLabel.Click
         If selectedUnderline = False Then
             UnderlineLabel.BorderStyle = BorderStyle.FixedSingle
             selectedUnderline = True

@@ -283,7 +283,7 @@ Public Class Connection
         ''' <summary>Adds a group.</summary>
         Public Sub SendContactChange(ByVal name As String)
             Dim groups As IEnumerable(Of ServerDirectory.ServerEntry) = AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Group)
-            Change(8, name, If(groups.Any(), groups.Max(Function(e) e.Sequence), 0) + 1, 0, ServerDirectory.ContactKind.Group)
+            Change(8, name, If(groups.Any(), groups.Max(Function(e) e.GroupId), 0) + 1, 0, ServerDirectory.ContactKind.Group)
         End Sub
 
         ''' <summary>Adds a buddy to a group.</summary>
@@ -309,9 +309,9 @@ Public Class Connection
             _owner.Send(w)
             _owner.Send(New PacketWriter(SnacFamily.Feedbag, &H12))
             If subtype = 8 Then
-                AppState.ContactData.Entries.Add(New ServerDirectory.ServerEntry With {.Kind = kind, .Address = name, .Sequence = groupId, .Id = itemId})
+                AppState.ContactData.Entries.Add(New ServerDirectory.ServerEntry With {.Kind = kind, .Address = name, .GroupId = groupId, .Id = itemId})
             Else
-                AppState.ContactData.Entries.RemoveAll(Function(e) e.Sequence = groupId AndAlso (kind = ServerDirectory.ContactKind.Group OrElse e.Id = itemId))
+                AppState.ContactData.Entries.RemoveAll(Function(e) e.GroupId = groupId AndAlso (kind = ServerDirectory.ContactKind.Group OrElse e.Id = itemId))
             End If
             AppState.MessagingWindow.RefreshContacts()
         End Sub

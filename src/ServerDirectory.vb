@@ -11,7 +11,7 @@ Public Class ServerDirectory
     Public Class ServerEntry
         Public Kind As ContactKind
         ''' <summary>The group id.</summary>
-        Public Sequence As Integer
+        Public GroupId As Integer
         ''' <summary>The name.</summary>
         Public Address As String
         ''' <summary>The item id.</summary>
@@ -43,12 +43,12 @@ Public Class ServerDirectory
         For i As Integer = 1 To count
             Dim e As New ServerEntry
             e.Address = r.ReadString(r.ReadWord(False), False)
-            e.Sequence = r.ReadWord(False)
+            e.GroupId = r.ReadWord(False)
             e.Id = r.ReadWord(False)
             Dim type As Integer = r.ReadWord(False)
             r.Skip(r.ReadWord(False))
             e.Kind = CType(type, ContactKind)
-            If (type = ContactKind.Buddy OrElse type = ContactKind.Group) AndAlso e.Sequence <> 0 Then Entries.Add(e)
+            If (type = ContactKind.Buddy OrElse type = ContactKind.Group) AndAlso e.GroupId <> 0 Then Entries.Add(e)
         Next
     End Sub
 End Class

@@ -186,8 +186,8 @@ Public Class AddBuddyForm
     Private Sub AddBuddy(ByVal sender As Object, ByVal e As EventArgs) Handles AddButton.Click
         If NameBox.Text = String.Empty OrElse GroupBox_.SelectedItem Is Nothing Then Return
         Dim group As ServerDirectory.ServerEntry = AppState.ContactData.Entries.First(Function(x) x.Kind = ServerDirectory.ContactKind.Group AndAlso x.Address = CStr(GroupBox_.SelectedItem))
-        AppState.Connection.ContactGroups.SendContactChange(NameBox.Text, group.Sequence)
-        If AppState.MessagingWindow._chatForm IsNot Nothing AndAlso Not AppState.MessagingWindow._chatForm.IsDisposed Then AppState.MessagingWindow._chatForm.LoadContacts()
+        AppState.Connection.ContactGroups.SendContactChange(NameBox.Text, group.GroupId)
+        If AppState.MessagingWindow._contactsForm IsNot Nothing AndAlso Not AppState.MessagingWindow._contactsForm.IsDisposed Then AppState.MessagingWindow._contactsForm.LoadContacts()
         Close()
     End Sub
 End Class

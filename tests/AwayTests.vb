@@ -19,7 +19,7 @@ Public Class AwayTests
     Public Sub WriteGoAwayComeBack()
         Ui.Run(Sub()
                    Ui.SignOnAndWait("alice", "alice123")
-                   Ui.Call_(AppState.MessagingWindow, "PictureBoxEnter", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                   Ui.Call_(AppState.MessagingWindow, "AwayMsgButton_Click", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                    Assert.True(AppState.MessagingWindow.AwayContextMenu.Visible)
                    AppState.MessagingWindow.AwayContextMenu.Close()
                    Ui.Call_(AppState.MessagingWindow, "menuAwayMessageClick", Nothing, EventArgs.Empty)

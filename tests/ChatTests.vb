@@ -52,7 +52,7 @@ Public Class ChatTests
 
                    Dim theirs As ChatForm2 = Join(bob, "chess")
                    Assert.True(Ui.WaitFor(Function() mine.ParticipantList.Items.Contains("bob") AndAlso theirs.ParticipantList.Items.Contains("alice")))
-                   Ui.Call_(mine, "b_lbl_DoubleClick", Nothing, EventArgs.Empty)
+                   Ui.Call_(mine, "BoldLabel_Click", Nothing, EventArgs.Empty)
                    Ui.Call_(mine, "i_label_Click", Nothing, EventArgs.Empty)
                    Ui.Field(Of RichTextBox)(mine, "SendTextBox").Text = "check"
                    Ui.Call_(mine, "ChangeFont", Nothing, New KeyEventArgs(Keys.Enter))
@@ -63,7 +63,7 @@ Public Class ChatTests
                    Assert.Equal(String.Empty, mine.SendTextBox.Text)
                    ' What goes to the room is well formed: colours in their attributes, each style tag closed.
                    Ui.Field(Of System.Windows.Forms.Timer)(theirs.Session, "_timer").Stop()
-                   Ui.Call_(mine, "udlsb_Click", Nothing, EventArgs.Empty)
+                   Ui.Call_(mine, "UnderlineLabel_Click", Nothing, EventArgs.Empty)
                    mine.SendTextBox.Text = "again"
                    Ui.Call_(mine, "c_SendICBM_Click", Nothing, EventArgs.Empty)
                    Dim link As FlapStream = Ui.Field(Of FlapStream)(theirs.Session, "_link")

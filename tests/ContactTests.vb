@@ -3,7 +3,7 @@ Public Class ContactTests
 
     Private Shared Function OpenContacts() As ContactsForm
         Ui.Call_(AppState.MessagingWindow, "SetupButton_Click", Nothing, EventArgs.Empty)
-        Return AppState.MessagingWindow._chatForm
+        Return AppState.MessagingWindow._contactsForm
     End Function
 
     Private Shared Function ContactsText(ByVal form As ContactsForm) As String
@@ -21,7 +21,7 @@ Public Class ContactTests
                    Ui.SignOnAndWait("bob", "bob123")
                    Dim contacts As ContactsForm = OpenContacts()
                    Assert.Equal("Buddies:alice,carol", ContactsText(contacts))
-                   Ui.Call_(contacts, "c_objAdd_Click", Nothing, EventArgs.Empty)
+                   Ui.Call_(contacts, "c_buddyAdd_Click", Nothing, EventArgs.Empty)
                    Dim add As AddBuddyForm = Ui.OpenForm(Of AddBuddyForm)()
                    add.NameBox.Text = "dave"
                    add.AddButton.PerformClick()
@@ -60,7 +60,7 @@ Public Class ContactTests
                    Assert.True(contacts.IsDisposed)
                    AppState.Connection.ContactGroups.SendContactChange("Work")
                    Assert.Equal("Friends:alice | Family:bob | Work:", ContactsText(OpenContacts()))
-                   Delete(AppState.MessagingWindow._chatForm, "Work")
+                   Delete(AppState.MessagingWindow._contactsForm, "Work")
                    Ui.SignOff()
                End Sub)
     End Sub

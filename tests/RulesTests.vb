@@ -66,7 +66,7 @@ Public Class RulesTests
                    Dim item As Func(Of String, Integer, Integer, Integer, String, String) = Function(n, g, i, t, d) PasswordEncoder.Word(n.Length) & n & PasswordEncoder.Word(g) & PasswordEncoder.Word(i) & PasswordEncoder.Word(t) & PasswordEncoder.Word(d.Length) & d
                    Dim list As New ServerDirectory()
                    list.Parse(ChrW(0) & PasswordEncoder.Word(4) & item("", 0, 0, 1, FlapStream.Tlv(&HC8, "xx")) & item("Friends", 3, 0, 1, String.Empty) & item("bob", 3, 9, 0, FlapStream.Tlv(&H131, "Bob")) & item("eve", 0, 4, 3, String.Empty) & PasswordEncoder.Dword(0.0))
-                   Assert.Equal({"Group Friends 3 0", "Buddy bob 3 9"}, list.Entries.Select(Function(e) e.Kind.ToString() & " " & e.Address & " " & e.Sequence & " " & e.Id).ToArray())
+                   Assert.Equal({"Group Friends 3 0", "Buddy bob 3 9"}, list.Entries.Select(Function(e) e.Kind.ToString() & " " & e.Address & " " & e.GroupId & " " & e.Id).ToArray())
                    Assert.True(list.IsBuddy("bob"))
                    Assert.False(list.IsBuddy("Friends"))
                End Sub)
