@@ -79,7 +79,7 @@ Public Class ConversationWindow
         End If
     End Sub
 
-    Private Sub Closed_(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub ConversationWindow_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         If ScreenName IsNot Nothing AndAlso AppState.MessagingWindow._openChats.Contains(ScreenName) Then AppState.MessagingWindow._openChats.Remove(ScreenName)
     End Sub
 End Class
@@ -105,7 +105,7 @@ End Class
 Public Class MessageWindow
     Inherits Form
     Friend ReadOnly InfoLabel As New Label With {.Dock = DockStyle.Fill}
-    Friend WithEvents AcceptButton_ As New Button With {.Text = "Accept", .Dock = DockStyle.Left}
+    Friend WithEvents AcceptInvitationButton As New Button With {.Text = "Accept", .Dock = DockStyle.Left}
     Friend WithEvents DeclineButton As New Button With {.Text = "Decline", .Dock = DockStyle.Right}
     Private _room As String
 
@@ -113,7 +113,7 @@ Public Class MessageWindow
         Text = "Chat invitation"
         ClientSize = New Size(300, 140)
         Dim buttons As New Panel With {.Dock = DockStyle.Bottom, .Height = 28}
-        buttons.Controls.Add(AcceptButton_)
+        buttons.Controls.Add(AcceptInvitationButton)
         buttons.Controls.Add(DeclineButton)
         Controls.Add(InfoLabel)
         Controls.Add(buttons)
@@ -124,7 +124,7 @@ Public Class MessageWindow
         InfoLabel.Text = screenName & " (warning " & warning & "%) invites you to the room " & room & ":" & vbCrLf & message
     End Sub
 
-    Private Sub Accept(ByVal sender As Object, ByVal e As EventArgs) Handles AcceptButton_.Click
+    Private Sub Accept(ByVal sender As Object, ByVal e As EventArgs) Handles AcceptInvitationButton.Click
         AppState.Connection.Rooms.JoinRoom(_room, ResourceStrings.GetString(-1846906975))
         Close()
     End Sub
@@ -140,13 +140,13 @@ End Class
 Public Class ExitPromptForm
     Inherits Form
     Friend ReadOnly NameBox As New TextBox With {.Dock = DockStyle.Top}
-    Friend ReadOnly MessageBox_ As New TextBox With {.Dock = DockStyle.Fill, .Multiline = True}
+    Friend ReadOnly MessageTextBox As New TextBox With {.Dock = DockStyle.Fill, .Multiline = True}
     Friend WithEvents SaveButton As New Button With {.Text = "Save", .Dock = DockStyle.Bottom}
 
     Public Sub New()
         Text = "New away message"
         ClientSize = New Size(300, 200)
-        Controls.Add(MessageBox_)
+        Controls.Add(MessageTextBox)
         Controls.Add(NameBox)
         Controls.Add(New Label With {.Text = "Name, then the message:", .Dock = DockStyle.Top})
         Controls.Add(SaveButton)
@@ -155,7 +155,7 @@ Public Class ExitPromptForm
     Private Sub Save(ByVal sender As Object, ByVal e As EventArgs) Handles SaveButton.Click
         If NameBox.Text = String.Empty Then Return
         Dim isNew As Boolean = Not AppState.AwayMessages.Names.Contains(NameBox.Text)
-        AppState.AwayMessages.Add(NameBox.Text, MessageBox_.Text)
+        AppState.AwayMessages.Add(NameBox.Text, MessageTextBox.Text)
         If isNew Then AppState.MessagingWindow.AddAwayItem(NameBox.Text)
         Close()
     End Sub
@@ -167,25 +167,25 @@ End Class
 Public Class AddBuddyForm
     Inherits Form
     Friend ReadOnly NameBox As New TextBox With {.Dock = DockStyle.Top}
-    Friend ReadOnly GroupBox_ As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Friend ReadOnly GroupList As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
     Friend WithEvents AddButton As New Button With {.Text = "Add", .Dock = DockStyle.Bottom}
 
     Public Sub New()
         Text = "Add a buddy"
         ClientSize = New Size(220, 110)
-        Controls.Add(GroupBox_)
+        Controls.Add(GroupList)
         Controls.Add(NameBox)
         Controls.Add(New Label With {.Text = "Screen name, then its group:", .Dock = DockStyle.Top})
         Controls.Add(AddButton)
         For Each g As ServerDirectory.ServerEntry In AppState.ContactData.Entries.Where(Function(x) x.Kind = ServerDirectory.ContactKind.Group)
-            GroupBox_.Items.Add(g.Address)
+            GroupList.Items.Add(g.Address)
         Next
-        If GroupBox_.Items.Count > 0 Then GroupBox_.SelectedIndex = 0
+        If GroupList.Items.Count > 0 Then GroupList.SelectedIndex = 0
     End Sub
 
     Private Sub AddBuddy(ByVal sender As Object, ByVal e As EventArgs) Handles AddButton.Click
-        If NameBox.Text = String.Empty OrElse GroupBox_.SelectedItem Is Nothing Then Return
-        Dim group As ServerDirectory.ServerEntry = AppState.ContactData.Entries.First(Function(x) x.Kind = ServerDirectory.ContactKind.Group AndAlso x.Address = CStr(GroupBox_.SelectedItem))
+        If NameBox.Text = String.Empty OrElse GroupList.SelectedItem Is Nothing Then Return
+        Dim group As ServerDirectory.ServerEntry = AppState.ContactData.Entries.First(Function(x) x.Kind = ServerDirectory.ContactKind.Group AndAlso x.Address = CStr(GroupList.SelectedItem))
         AppState.Connection.ContactGroups.SendContactChange(NameBox.Text, group.GroupId)
         If AppState.MessagingWindow._contactsForm IsNot Nothing AndAlso Not AppState.MessagingWindow._contactsForm.IsDisposed Then AppState.MessagingWindow._contactsForm.LoadContacts()
         Close()

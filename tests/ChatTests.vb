@@ -33,13 +33,13 @@ Public Class ChatTests
         Ui.Run(Sub()
                    Dim bob As New RawClient("bob", "bob123")
                    Ui.SignOnAndWait("alice", "alice123")
-                   Ui.Select_("bob")
-                   Ui.Call_(AppState.MessagingWindow, "menuSendInviteClick", Nothing, EventArgs.Empty)
+                   Ui.SelectNode("bob")
+                   Ui.CallMember(AppState.MessagingWindow, "menuSendInviteClick", Nothing, EventArgs.Empty)
                    Dim invite As InviteForm = Ui.OpenForm(Of InviteForm)()
                    Assert.Equal("bob", invite.GetSnListBox().Text)
                    invite.ChatRoomNameBox.Text = "chess"
                    invite.InviteMessageBox.Text = "come play"
-                   Ui.Call_(invite, "SendInviteButton_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(invite, "SendInviteButton_Click", Nothing, EventArgs.Empty)
                    Assert.True(Ui.WaitFor(Function() RoomWindow() IsNot Nothing))
                    Dim mine As ChatForm2 = RoomWindow()
                    Assert.Equal("Chat with: chess", mine.Text)
@@ -52,10 +52,10 @@ Public Class ChatTests
 
                    Dim theirs As ChatForm2 = Join(bob, "chess")
                    Assert.True(Ui.WaitFor(Function() mine.ParticipantList.Items.Contains("bob") AndAlso theirs.ParticipantList.Items.Contains("alice")))
-                   Ui.Call_(mine, "BoldLabel_Click", Nothing, EventArgs.Empty)
-                   Ui.Call_(mine, "i_label_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "BoldLabel_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "i_label_Click", Nothing, EventArgs.Empty)
                    Ui.Field(Of RichTextBox)(mine, "SendTextBox").Text = "check"
-                   Ui.Call_(mine, "ChangeFont", Nothing, New KeyEventArgs(Keys.Enter))
+                   Ui.CallMember(mine, "ChangeFont", Nothing, New KeyEventArgs(Keys.Enter))
                    Assert.True(Ui.WaitFor(Function() theirs.IncomingText.Text.Contains("alice: check") AndAlso mine.IncomingText.Text.Contains("alice: check")))
                    theirs.IncomingText.Select(theirs.IncomingText.Text.IndexOf("check"), 5)
                    Assert.Equal(FontStyle.Bold Or FontStyle.Italic, theirs.IncomingText.SelectionFont.Style)
@@ -63,9 +63,9 @@ Public Class ChatTests
                    Assert.Equal(String.Empty, mine.SendTextBox.Text)
                    ' What goes to the room is well formed: colours in their attributes, each style tag closed.
                    Ui.Field(Of System.Windows.Forms.Timer)(theirs.Session, "_timer").Stop()
-                   Ui.Call_(mine, "UnderlineLabel_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "UnderlineLabel_Click", Nothing, EventArgs.Empty)
                    mine.SendTextBox.Text = "again"
-                   Ui.Call_(mine, "c_SendICBM_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "c_SendICBM_Click", Nothing, EventArgs.Empty)
                    Dim link As FlapStream = Ui.Field(Of FlapStream)(theirs.Session, "_link")
                    Dim frames As New List(Of String)
                    Assert.True(Ui.WaitFor(Function()
@@ -75,8 +75,8 @@ Public Class ChatTests
                    Assert.Contains("<SUP><FONT COLOR=""FF0000"" BACK=""000000"" SIZE=""3""><B><I><U>again</U></I></B></FONT></SUP>", frames.First(Function(f) f.Contains("again")))
 
                    mine.ParticipantList.SelectedItem = "bob"
-                   Ui.Call_(mine, "sendicbm", Nothing, EventArgs.Empty)
-                   Ui.Call_(mine, "sendicbm", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "sendicbm", Nothing, EventArgs.Empty)
+                   Ui.CallMember(mine, "sendicbm", Nothing, EventArgs.Empty)
                    Assert.True(AppState.MessagingWindow._openChats.Contains("bob"))
                    Assert.Equal(1, Application.OpenForms.OfType(Of ConversationWindow)().Count())
                    CType(AppState.MessagingWindow._openChats("bob"), ConversationWindow).Close()
@@ -102,7 +102,7 @@ Public Class ChatTests
                    Dim accepted As New MessageWindow()
                    accepted.SetInvitation("bob", "come", 0, "go")
                    accepted.Show()
-                   accepted.AcceptButton_.PerformClick()
+                   accepted.AcceptInvitationButton.PerformClick()
                    Assert.True(Ui.WaitFor(Function() RoomWindow() IsNot Nothing AndAlso RoomWindow().Text = "Chat with: go"))
                    Assert.True(Ui.WaitFor(Function() RoomWindow().ParticipantList.Items.Contains("carol")))
                    RoomWindow().Close()

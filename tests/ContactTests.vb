@@ -2,7 +2,7 @@ Public Class ContactTests
     Private Shared ReadOnly Offline As String = ResourceStrings.GetString(-1846902814)
 
     Private Shared Function OpenContacts() As ContactsForm
-        Ui.Call_(AppState.MessagingWindow, "SetupButton_Click", Nothing, EventArgs.Empty)
+        Ui.CallMember(AppState.MessagingWindow, "SetupButton_Click", Nothing, EventArgs.Empty)
         Return AppState.MessagingWindow._contactsForm
     End Function
 
@@ -12,7 +12,7 @@ Public Class ContactTests
 
     Private Shared Sub Delete(ByVal form As ContactsForm, ByVal text As String)
         form.T_ContactsList.SelectedNode = form.T_ContactsList.Nodes.Cast(Of TreeNode)().SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)().Concat({g})).First(Function(n) n.Text = text)
-        Ui.Call_(form, "c_objDelete_Click", Nothing, EventArgs.Empty)
+        Ui.CallMember(form, "c_objDelete_Click", Nothing, EventArgs.Empty)
     End Sub
 
     <Fact>
@@ -21,14 +21,14 @@ Public Class ContactTests
                    Ui.SignOnAndWait("bob", "bob123")
                    Dim contacts As ContactsForm = OpenContacts()
                    Assert.Equal("Buddies:alice,carol", ContactsText(contacts))
-                   Ui.Call_(contacts, "c_buddyAdd_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(contacts, "c_buddyAdd_Click", Nothing, EventArgs.Empty)
                    Dim add As AddBuddyForm = Ui.OpenForm(Of AddBuddyForm)()
                    add.NameBox.Text = "dave"
                    add.AddButton.PerformClick()
                    Assert.Equal("Buddies:alice,carol,dave", ContactsText(contacts))
                    Assert.Equal("Buddies: | " & Offline & ":alice,carol,dave", Ui.TreeText())
                    Ui.InputAnswers.Enqueue("Chess")
-                   Ui.Call_(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
                    Assert.Equal("Buddies:alice,carol,dave | Chess:", ContactsText(contacts))
                    Ui.SignOff()
                    Ui.SignOnAndWait("bob", "bob123")
@@ -50,13 +50,13 @@ Public Class ContactTests
         Ui.Run(Sub()
                    Ui.SignOnAndWait("carol", "carol123")
                    Dim contacts As ContactsForm = OpenContacts()
-                   Ui.Call_(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
                    Ui.InputAnswers.Enqueue("Family")
-                   Ui.Call_(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(contacts, "c_groupAdd_Click", Nothing, EventArgs.Empty)
                    Assert.EndsWith("Duplicate groups with the same name are not allowed.", Ui.NextDialog())
                    Assert.Equal("Friends:alice | Family:bob", ContactsText(contacts))
                    Assert.Equal(2, AppState.ContactData.Entries.Where(Function(e) e.Kind = ServerDirectory.ContactKind.Group).Count())
-                   Ui.Call_(contacts, "c_returntoCL_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(contacts, "c_returntoCL_Click", Nothing, EventArgs.Empty)
                    Assert.True(contacts.IsDisposed)
                    AppState.Connection.ContactGroups.SendContactChange("Work")
                    Assert.Equal("Friends:alice | Family:bob | Work:", ContactsText(OpenContacts()))

@@ -33,17 +33,17 @@ Public Class StartTests
                    Assert.Equal(CStr(port), portBox.Text)
                    host.Text = "example.test"
                    portBox.Text = "12ab"
-                   Ui.Call_(s, "c_Savesettings_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "c_Savesettings_Click", Nothing, EventArgs.Empty)
                    Assert.Equal("example.test", Reloaded().Host)
                    Assert.Equal(12, Reloaded().Port)
                    host.Text = "other.test"
-                   Ui.Call_(s, "c_cancelsettings_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "c_cancelsettings_Click", Nothing, EventArgs.Empty)
                    Assert.True(s.IsDisposed)
                    Assert.Equal("example.test", Reloaded().Host)
                    s = New SettingsForm()
                    s.Show()
                    s.SavePasswordCheckBox.Checked = True
-                   Ui.Call_(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
                    s.Close()
                    s = New SettingsForm()
                    s.Show()
@@ -51,10 +51,10 @@ Public Class StartTests
                    Assert.True(s.SavePasswordCheckBox.Checked)
                    Assert.False(s.AutoSignOnCheckBox.Checked)
                    s.SavePasswordCheckBox.Checked = False
-                   Ui.Call_(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "SavePasswordCheckBox_Click", Nothing, EventArgs.Empty)
                    Ui.Field(Of TextBox)(s, "t_serverhost").Text = "127.0.0.1"
                    Ui.Field(Of TextBox)(s, "t_serverport").Text = CStr(port)
-                   Ui.Call_(s, "c_saveok_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "c_saveok_Click", Nothing, EventArgs.Empty)
                    Assert.True(s.IsDisposed)
                    Assert.Equal(port, Reloaded().Port)
                End Sub)
@@ -71,11 +71,11 @@ Public Class StartTests
                        Ui.FileAnswer = Path.Combine(Ui.DataFolder, size.Width & ".bin")
                        Directory.CreateDirectory(Ui.DataFolder)
                        Call New Bitmap(size.Width, size.Height).Save(Ui.FileAnswer, Imaging.ImageFormat.Png)
-                       Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
+                       Ui.CallMember(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
                    Next
                    ' Cancel loads nothing, not even the file picked before.
                    Ui.FileAnswer = Nothing
-                   Ui.Call_(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
+                   Ui.CallMember(s, "BrowseIconButton_Click", Nothing, EventArgs.Empty)
                    Assert.EndsWith(vbTab & ResourceStrings.GetString(-1846913892), Ui.NextDialog())
                    Assert.Empty(Ui.Dialogs)
                    s.Close()

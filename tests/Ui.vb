@@ -96,7 +96,7 @@ Public Module Ui
     End Function
 
     ''' <summary>Calls a form's private member, as its control's event would.</summary>
-    Public Function Call_(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+    Public Function CallMember(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
@@ -118,7 +118,7 @@ Public Module Ui
         login.Show()
         Field(Of ComboBox)(login, "b_screennames").Text = name
         Field(Of TextBox)(login, "t_passw").Text = password
-        Call_(login, "c_signon_Click", login, EventArgs.Empty)
+        CallMember(login, "c_signon_Click", login, EventArgs.Empty)
     End Sub
 
     Public Sub SignOnAndWait(ByVal name As String, ByVal password As String)
@@ -127,7 +127,7 @@ Public Module Ui
     End Sub
 
     Public Sub SignOff()
-        Call_(AppState.MessagingWindow, "menuSignOffClick", Nothing, EventArgs.Empty)
+        CallMember(AppState.MessagingWindow, "menuSignOffClick", Nothing, EventArgs.Empty)
     End Sub
 
     ''' <summary>The tree as "group:buddy,buddy" texts joined by " | ".</summary>
@@ -136,7 +136,7 @@ Public Module Ui
     End Function
 
     ''' <summary>Selects a node of the buddy list by its text.</summary>
-    Public Sub Select_(ByVal text As String)
+    Public Sub SelectNode(ByVal text As String)
         Dim tree As TreeView = AppState.MessagingWindow.ContactsTree
         tree.SelectedNode = tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)().Concat({g})).First(Function(n) n.Text = text)
     End Sub
