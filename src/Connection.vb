@@ -292,9 +292,9 @@ Public Class Connection
             Change(8, name, groupId, If(entries.Any(), entries.Max(Function(e) e.Id), 0) + 1, ServerDirectory.ContactKind.Buddy)
         End Sub
 
-        ''' <summary>Deletes an item: type 0 a buddy, 1 a group with its buddies.</summary>
-        Public Sub SendContactChange(ByVal name As String, ByVal groupId As Integer, ByVal itemId As Integer, ByVal type As Integer)
-            Change(&HA, name, groupId, itemId, CType(type, ServerDirectory.ContactKind))
+        ''' <summary>Deletes an item: a buddy, or a group with its buddies.</summary>
+        Public Sub SendContactChange(ByVal name As String, ByVal groupId As Integer, ByVal itemId As Integer, ByVal kind As ServerDirectory.ContactKind)
+            Change(&HA, name, groupId, itemId, kind)
         End Sub
 
         Private Sub Change(ByVal subtype As Integer, ByVal name As String, ByVal groupId As Integer, ByVal itemId As Integer, ByVal kind As ServerDirectory.ContactKind)

@@ -57,12 +57,12 @@ Public Class ContactsForm
             ' A node with no Tag splits to a single empty field and is ignored.
             If fields.Length > 1 Then
                 If fields(0) = "Group" Then
-                    AppState.Connection.ContactGroups.SendContactChange(fields(2), CInt(fields(1)), 0, 1)
+                    AppState.Connection.ContactGroups.SendContactChange(fields(2), CInt(fields(1)), 0, ServerDirectory.ContactKind.Group)
                     T_ContactsList.SelectedNode.Remove()
                 End If
 
                 If fields(0) = "Buddy" Then
-                    AppState.Connection.ContactGroups.SendContactChange(fields(3), CInt(fields(2)), CInt(fields(1)), 0)
+                    AppState.Connection.ContactGroups.SendContactChange(fields(3), CInt(fields(2)), CInt(fields(1)), ServerDirectory.ContactKind.Buddy)
                     T_ContactsList.SelectedNode.Remove()
                 End If
             End If

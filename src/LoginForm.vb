@@ -106,7 +106,7 @@ Public NotInheritable Class LoginForm
 
     End Sub
     Private Sub l_screenurl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles l_screenurl.Click
-        Process.Start(ResourceStrings.GetString(-1846911233), CStr(1))
+        Process.Start(ResourceStrings.GetString(-1846911233), "1")
     End Sub
     Private Sub AutoLoginCheck_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoLoginCheck.Click
         AppState.UserPreferences.SetAutoSignOn(AutoLoginCheck.Checked)
